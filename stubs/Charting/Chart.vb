@@ -200,7 +200,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim xTicks = Ticks(area.AxisX, xr)
                 For Each v In xTicks
                     Dim px = CSng(area.AxisX.ValueToPixelPosition(v))
-                    If area.AxisX.MajorGrid.Enabled Then
+                    If area.AxisX.MajorGrid.Enabled AndAlso area.AxisX.MajorGrid.LineDashStyle <> ChartDashStyle.NotSet Then
                         Using pn As New Pen(area.AxisX.MajorGrid.LineColor) With {.DashStyle = DashOf(area.AxisX.MajorGrid.LineDashStyle)}
                             g.DrawLine(pn, px, plotRect.Top, px, plotRect.Bottom)
                         End Using
@@ -218,7 +218,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Dim yr = ax.ViewRange()
                     For Each v In Ticks(ax, yr)
                         Dim py = CSng(ax.ValueToPixelPosition(v))
-                        If ax.MajorGrid.Enabled AndAlso (Not ax.IsSecondary OrElse Not area.AxisY.MajorGrid.Enabled) Then
+                        If ax.MajorGrid.Enabled AndAlso ax.MajorGrid.LineDashStyle <> ChartDashStyle.NotSet AndAlso (Not ax.IsSecondary OrElse Not area.AxisY.MajorGrid.Enabled) Then
                             Using pn As New Pen(ax.MajorGrid.LineColor) With {.DashStyle = DashOf(ax.MajorGrid.LineDashStyle)}
                                 g.DrawLine(pn, plotRect.Left, py, plotRect.Right, py)
                             End Using
