@@ -41,7 +41,7 @@ Public Class Charter_Add
     ''' codig is converted to Integer on assignment, so a non-numeric string throws. Set this before
     ''' Charter_Add_Load for the jump to run.
     ''' </summary>
-    Public WriteOnly Property FromAquatool(ByVal Tipo As Integer, ByVal nom As String, ByVal codig As String, ByVal model As String) As Boolean
+    Default Public WriteOnly Property FromAquatool(ByVal Tipo As Integer, ByVal nom As String, ByVal codig As String, ByVal model As String) As Boolean
         Set(ByVal Value As Boolean)
             FromDALVOLOR = Value
             TipoElement = Tipo

@@ -300,8 +300,7 @@ Public Class Charter_Analisis
         Catch ex As Exception
             MsgBox("Ha habido un error durante el proceso. Puede deberse a que el archivo gdgescal.xls esté abierto o que no exista el archivo original gdgescal0.xls en el directorio de Aquatool.", MsgBoxStyle.Critical)
         End Try
-        Dim oExcelType As Type = Type.GetTypeFromCLSID(New Guid("00024500-0000-0000-C000-000000000046"))
-        Dim oExcelApp As Excel.Application = Activator.CreateInstance(oExcelType)
+        Dim oExcelApp As Excel.Application = CreateObject("Excel.Application")
         Try
             Dim oBook As Excel.Workbook = oExcelApp.Workbooks.Open(rutaGD_gescal & "\gdgescal.xls")
             oExcelApp.Visible = False

@@ -5,6 +5,7 @@ Public Class Form1
     Public Nocargar As Boolean = True
     Public ArchIncorr As Boolean = False
     Friend LectorDatos As New ControlDatos
+    Friend Charter_Resumenes1 As New Charter_Resumenes
     Public Arch1 As String = ""
     Public Arch2 As String = ""
     Public CodProg As Integer
@@ -66,6 +67,8 @@ Public Class Form1
         Charter_Add1.AsignarGrafico = Charter_Grafico1
         Charter_Analisis1.AsignarGrafico = Charter_Grafico1
         Charter_Observados1.AsignarGrafico = Charter_Grafico1
+        Charter_Resumenes1.AsignarDatos = LectorDatos
+        Charter_Resumenes1.AsignarGrafico = Charter_Grafico1
 
         ' Initial panel width. SplitContainer1_SplitterMoved keeps it current afterwards.
         Charter_Grafico1.SplitWittth = SplitContainer1.Panel1.Width
