@@ -19,7 +19,7 @@ Friend Module DialectoJet
 
     ''' <summary>DELETE T.* FROM (T) becomes DELETE FROM T; UPDATE T SET T.c = v becomes SET c = v.</summary>
     Public Function Traducir(ByVal sql As String) As String
-        Dim borrar = Regex.Match(sql, "^\s*DELETE\s+.*?\bFROM\s*\(?\s*(\w+)\s*\)?(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
+        Dim borrar = Regex.Match(sql, "^\s*DELETE\s+.*?\bFROM\s*\(?\s*(\w+)\)?(.*)$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         If borrar.Success Then Return "DELETE FROM " & borrar.Groups(1).Value & borrar.Groups(2).Value
         Dim actualizar = Regex.Match(sql, "^\s*UPDATE\s+(\w+)\s+SET\s+(.*?)(\s+WHERE\s.*)?$", RegexOptions.IgnoreCase Or RegexOptions.Singleline)
         If actualizar.Success Then

@@ -30,6 +30,26 @@ Public Class DialogHelper
         Next
     End Sub
 
+    ''' <summary>An OnDialog that answers a file dialog with this path.</summary>
+    Public Shared Function Archivo(ruta As String) As Action(Of Form)
+        Return Sub(f)
+                   Dim controles = Todos(f)
+                   Dim nombre = controles.OfType(Of ComboBox)().FirstOrDefault(Function(c) c.DropDownStyle = ComboBoxStyle.DropDown)
+                   If nombre Is Nothing Then Return
+                   nombre.Text = ruta
+                   controles.OfType(Of Button)().First(Function(b) b.Text.Replace("&", "") = "Open" OrElse b.Text.Replace("&", "") = "Save").PerformClick()
+               End Sub
+    End Function
+
+    Public Shared Function Todos(c As Control) As List(Of Control)
+        Dim lista As New List(Of Control)
+        For Each h As Control In c.Controls
+            lista.Add(h)
+            lista.AddRange(Todos(h))
+        Next
+        Return lista
+    End Function
+
     Public Sub Dispose() Implements IDisposable.Dispose
         timer.Stop()
         timer.Dispose()

@@ -86,13 +86,16 @@ Public Class FlowProgramTests
             f.CB_Etap.SelectedIndex = 1
             f.CB_Simges.Checked = False
             File.WriteAllText(Path.Combine(carpeta, "Caudales.txt"), "")
+            f.CB_Estadísticos.Checked = True
+            DirectCast(f.DG_Estadísticos.DataSource, DataTable).Rows(0)("Info_Num") = 25
             f.Close()
             Assert.That(f.Visible, [Is].False)
         End Using
         Assert.That(Consulta("SELECT Info_Num FROM ECO_Tools WHERE Cod_Tool = 0 AND Cod_Info = 1").Rows(0)(0), [Is].EqualTo(2.5))
         Assert.That(Consulta("SELECT Info_Num FROM ECO_Tools WHERE Cod_Tool = 4 AND Cod_Info = 1").Rows(0)(0), [Is].EqualTo(1))
         Assert.That(Consulta("SELECT Info_Text FROM ECO_Tools WHERE Cod_Tool = 5 AND Cod_Info = 0").Rows(0)(0), [Is].EqualTo("NoSimges"))
-        Assert.That(Consulta("SELECT COUNT(*) FROM ECO_Tools WHERE Cod_Tool = 7").Rows(0)(0), [Is].EqualTo(3))
+        Dim percentiles = Consulta("SELECT Info_Num FROM ECO_Tools WHERE Cod_Tool = 7 ORDER BY Cod_Info")
+        Assert.That(percentiles.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))), [Is].EqualTo({25, 50, 90}))
     End Sub
 
     <Test>

@@ -6,24 +6,24 @@ Imports Mono.Data.Sqlite
 ''' </summary>
 Public Class EditorBDA
     Private ReadOnly msRutaBD As String
-    Private mConexion As SqliteConnection
+    Private ReadOnly mConexion As SqliteConnection
 
     Public Sub New(ByVal rutaBD As String, ByVal tipo As Integer)
         msRutaBD = rutaBD.Replace("\"c, IO.Path.DirectorySeparatorChar)
+        mConexion = New SqliteConnection("Data Source=" & msRutaBD & ";FailIfMissing=True")
     End Sub
 
     Public Sub AbrirBDA()
         Try
-            mConexion = New SqliteConnection("Data Source=" & msRutaBD & ";FailIfMissing=True")
-            mConexion.Open()
+            If mConexion.State <> ConnectionState.Open Then mConexion.Open()
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Atencion)
         End Try
     End Sub
 
+    ''' <summary>Closes the connection; a query still opens it for its own run, as a data adapter does.</summary>
     Public Sub CerrarBDA()
-        If mConexion IsNot Nothing Then mConexion.Close()
-        mConexion = Nothing
+        mConexion.Close()
     End Sub
 
     ''' <summary>Runs a statement that changes data, telling the user when it fails.</summary>

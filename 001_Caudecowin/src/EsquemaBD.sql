@@ -1,6 +1,7 @@
 -- The project database (an SQLite file under the .mdb name): the tables and the option rows that
 -- Tools reads by position.
-CREATE TABLE ECO_Tools (Cod_Tool INTEGER, Cod_Info INTEGER, Etiqueta TEXT, Info_Num DOUBLE, Info_Text TEXT);
+-- Info_text is written as Tools names its grid column: Mono looks grid columns up by name with case.
+CREATE TABLE ECO_Tools (Cod_Tool INTEGER, Cod_Info INTEGER, Etiqueta TEXT, Info_Num DOUBLE, Info_text TEXT);
 CREATE TABLE ECO_Escenarios (CodEscenario INTEGER PRIMARY KEY, Nom_Escenario TEXT);
 CREATE TABLE ECO_Hpu (Cod_Hpu INTEGER PRIMARY KEY, Nom_Hpu TEXT);
 CREATE TABLE ECO_Biop (Cod_Biop INTEGER PRIMARY KEY, Nom_Biop TEXT);

@@ -74,12 +74,14 @@ Public Class Charter_Add
         Next
         '
         '' Quitar datos
+        cargaDatos = True
         For Each Control As Control In GroupBox1.Controls
             If TypeOf Control Is ComboBox Then
                 CType(Control, ComboBox).SelectedIndex = -1
                 CType(Control, ComboBox).DataSource = Nothing
             End If
         Next
+        cargaDatos = False
         '
         ' Mostar los campos necesarios de los desplepagables y de las etiquetas
         Dim Et As String() = LectorDatos.DameEtiquetasDespleg

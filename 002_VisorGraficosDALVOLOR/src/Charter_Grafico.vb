@@ -1326,7 +1326,7 @@ VoleVuelta:
 
                 sizee = CInt(Chart1.ChartAreas(0).AxisY.ScaleView.Size * 1.55)
                 Chart1.ChartAreas(0).AxisY.ScaleView.Size = sizee
-                If Chart1.ChartAreas(0).AxisY.ScaleView.Size > 0 Then
+                If Chart1.ChartAreas(0).AxisY2.ScaleView.Size > 0 Then
                     sizee = CInt(Chart1.ChartAreas(0).AxisY2.ScaleView.Size * 1.55)
                     Chart1.ChartAreas(0).AxisY2.ScaleView.Size = sizee
                 End If

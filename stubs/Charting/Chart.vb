@@ -47,7 +47,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             DataManipulator = New DataManipulator(Me)
             Printing = New PrintingManager(Me)
             BackColor = Color.White
-            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.Selectable, True)
+            SetStyle(ControlStyles.AllPaintingInWmPaint Or ControlStyles.OptimizedDoubleBuffer Or ControlStyles.ResizeRedraw Or ControlStyles.UserPaint Or ControlStyles.Selectable Or ControlStyles.SupportsTransparentBackColor, True)
         End Sub
 
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
@@ -183,7 +183,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 ' The plot area within the axis titles and labels.
                 Dim hasY2 = Series.Any(Function(s) s.Enabled AndAlso s.YAxisType = AxisType.Secondary)
                 Dim left = 60.0F + If(area.AxisY.Title <> "", 18, 0), right = If(hasY2, 60.0F, 15.0F) + If(hasY2 AndAlso area.AxisY2.Title <> "", 18, 0)
-                Dim bottom = 40.0F + If(area.AxisX.Title <> "", 18, 0) + If(area.AxisX.LabelStyle.Format.Contains(vbLf), 14, 0)
+                Dim bottom = 40.0F + If(area.AxisX.Title <> "", 18, 0) + If(area.AxisX.LabelStyle.Format.Contains(vbLf), 14, 0) + If(area.AxisX.LabelStyle.Angle <> 0, 50, 0)
                 plotRect = New RectangleF(r.X + left, r.Y + 8, Math.Max(10, r.Width - left - right), Math.Max(10, r.Height - bottom - 8))
                 area.AxisX.PixelStart = plotRect.Left : area.AxisX.PixelEnd = plotRect.Right
                 area.AxisX2.PixelStart = plotRect.Left : area.AxisX2.PixelEnd = plotRect.Right
@@ -319,14 +319,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     AddSpots(s, pts)
                 Case Else
                     Using pn As New Pen(col, Math.Max(1, s.BorderWidth)) With {.DashStyle = DashOf(s.BorderDashStyle)}
+                        ' A point with no border width leaves out the stretch that reaches it.
                         Dim run As New List(Of PointF)
-                        For Each p In pts.Concat({PointF.Empty})
-                            If p.IsEmpty Then
+                        For i = 0 To pts.Count
+                            If i = pts.Count OrElse pts(i).IsEmpty OrElse s.Points(i).BorderWidth = 0 Then
                                 If run.Count > 1 Then If s.ChartType = SeriesChartType.Spline Then g.DrawCurve(pn, run.ToArray()) Else g.DrawLines(pn, run.ToArray())
                                 run.Clear()
-                            Else
-                                run.Add(p)
                             End If
+                            If i < pts.Count AndAlso Not pts(i).IsEmpty Then run.Add(pts(i))
                         Next
                     End Using
                     AddSpots(s, pts)
@@ -338,7 +338,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 If ms = MarkerStyle.None AndAlso (s.ChartType = SeriesChartType.Point OrElse s.ChartType = SeriesChartType.FastPoint) Then ms = MarkerStyle.Circle
                 If ms = MarkerStyle.None Then Continue For
                 Dim mc = If(Not s.Points(i).MarkerColor.IsEmpty, s.Points(i).MarkerColor, If(s.MarkerColor.IsEmpty, col, s.MarkerColor))
-                DrawMarker(g, ms, mc, If(s.MarkerBorderColor.IsEmpty, mc, s.MarkerBorderColor), pts(i), s.MarkerSize + s.Points(i).BorderWidth - 1)
+                DrawMarker(g, ms, mc, If(s.MarkerBorderColor.IsEmpty, mc, s.MarkerBorderColor), pts(i), s.MarkerSize)
             Next
         End Sub
 

@@ -373,6 +373,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Next
                 Next
             End If
+            ' An axis that no series uses is not drawn and has no range.
+            If IsSecondary AndAlso Double.IsInfinity(lo) Then Return {Double.NaN, Double.NaN}
             If Double.IsInfinity(lo) Then Return {0, 100}
             If Not Double.IsNaN(mMin) Then lo = mMin
             If Not Double.IsNaN(mMax) Then hi = mMax
