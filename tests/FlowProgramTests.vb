@@ -85,7 +85,14 @@ Public Class FlowProgramTests
             f.TB_CUQ.Text = "2.5"
             f.CB_Etap.SelectedIndex = 1
             f.CB_Simges.Checked = False
-            File.WriteAllText(Path.Combine(carpeta, "Caudales.txt"), "")
+            Dim fuera = Path.Combine(Path.GetTempPath(), "Q_" & Guid.NewGuid().ToString("N") & ".txt")
+            File.WriteAllText(fuera, "1 2 3")
+            Using dlg As New DialogHelper(DialogResult.Yes) With {.OnDialog = DialogHelper.Archivo(fuera)}
+                f.BT_Caudales.PerformClick()
+            End Using
+            File.Delete(fuera)
+            Assert.That(File.Exists(Path.Combine(carpeta, Path.GetFileName(fuera))), [Is].True)
+            Assert.That(f.TB_Caudales.Text, [Is].EqualTo(Path.GetFileName(fuera)))
             f.CB_Estadísticos.Checked = True
             DirectCast(f.DG_Estadísticos.DataSource, DataTable).Rows(0)("Info_Num") = 25
             f.Close()
@@ -133,12 +140,14 @@ Public Class FlowProgramTests
             Assert.That(dlg.Shown, [Is].EqualTo({Resources.CaudalDupli}))
             Principal.Dt_CurvaHPUTemp.Rows(1)("Caudal") = 3
             Principal.Dt_CurvaHPUTemp.Rows.Add(1, 20, 0.7)
-            f.LinkLabel1.Links(0).Enabled = True
+            Clipboard.SetText("1" & vbTab & "0.1" & vbLf & "2" & vbTab & "0.2" & vbLf)
+            f.BT_PortPapeles.PerformClick()
+            Assert.That(Principal.Dt_CurvaHPUTemp.Rows(1)("Valor_Hpu"), [Is].EqualTo(0.2))
             f.Close()
             Assert.That(f.Visible, [Is].False)
         End Using
         Dim puntos = Consulta("SELECT Caudal, Valor_Hpu FROM ECO_Hpu_Temp WHERE Cod_Hpu = 1 AND CodEscenario = 1 ORDER BY Caudal")
-        Assert.That(puntos.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))), [Is].EqualTo({0, 3, 5, 10, 20}))
+        Assert.That(puntos.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))), [Is].EqualTo({1, 2, 5, 10, 20}))
         Assert.That(Consulta("SELECT COUNT(*) FROM ECO_Hpu_Temp WHERE CodEscenario = 2").Rows(0)(0), [Is].EqualTo(3))
     End Sub
 

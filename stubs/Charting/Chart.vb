@@ -143,6 +143,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     For Each s In Series
                         If s.Enabled AndAlso s.IsVisibleInLegend Then entries.Add(Tuple.Create(If(s.LegendText = "", s.Name, s.LegendText), ColorOf(s), s, CObj(s)))
                     Next
+                    If legend.LegendItemOrder = LegendItemOrder.ReversedSeriesOrder Then entries.Reverse()
                     For Each it In legend.CustomItems
                         entries.Add(Tuple.Create(it.Name, it.Color, Series.FindByName(it.SeriesName), CObj(it)))
                     Next
