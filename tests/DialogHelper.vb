@@ -9,6 +9,11 @@ Public Class DialogHelper
     ''' <summary>Called with each dialog that is not a message box; it may fill it in and close it.</summary>
     Public OnDialog As Action(Of Form)
 
+    ''' <summary>Mono's file dialogs open on the desktop folder, and stop on a message when it is missing.</summary>
+    Shared Sub New()
+        Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.DesktopDirectory))
+    End Sub
+
     Public Sub New(ParamArray answers As DialogResult())
         For Each a In answers
             Me.answers.Enqueue(a)
@@ -17,18 +22,26 @@ Public Class DialogHelper
         timer.Start()
     End Sub
 
+    ''' <summary>Message boxes are answered first, since one may stand over another dialog.</summary>
     Private Sub Tick(sender As Object, e As EventArgs)
-        For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
-            If Not f.Visible OrElse Not f.Modal Then Continue For
-            If f.GetType().Name = "MessageBoxForm" Then
-                Dim field = f.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                Shown.Add(CStr(field.GetValue(f)))
-                f.DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
-            ElseIf OnDialog IsNot Nothing Then
-                OnDialog(f)
-            End If
-        Next
+        Dim visibles = Application.OpenForms.Cast(Of Form).Where(Function(f) f.Visible).ToList()
+        Dim abiertos = visibles.Where(Function(f) f.Modal).ToList()
+        Dim mensaje = visibles.FirstOrDefault(Function(f) f.GetType().Name = "MessageBoxForm")
+        If mensaje IsNot Nothing Then
+            Dim field = mensaje.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+            Shown.Add(CStr(field.GetValue(mensaje)))
+            mensaje.DialogResult = If(answers.Count > 0, answers.Dequeue(), DialogResult.OK)
+        ElseIf OnDialog IsNot Nothing AndAlso abiertos.Count > 0 AndAlso Not ocupado Then
+            ' Posted, so that a message box the dialog then shows is still answered by the next tick.
+            Dim dialogo = abiertos.Last()
+            ocupado = True
+            dialogo.BeginInvoke(New MethodInvoker(Sub()
+                                                      OnDialog(dialogo)
+                                                      ocupado = False
+                                                  End Sub))
+        End If
     End Sub
+    Private ocupado As Boolean
 
     ''' <summary>An OnDialog that answers a file dialog with this path.</summary>
     Public Shared Function Archivo(ruta As String) As Action(Of Form)
