@@ -37,6 +37,15 @@ Public Class FlowProgramTests
         Return d
     End Function
 
+    <Test>
+    Public Sub AStatementThatFailsIsReportedAsFailed()
+        Principal.mcBDA.AbrirBDA()
+        Assert.That(Principal.mcBDA.InserSQL2("DELETE ECO_Hpu_Temp.* FROM (ECO_Hpu_Temp) WHERE (((ECO_Hpu_Temp.Cod_Hpu) = 2));"), [Is].True)
+        Assert.That(Principal.mcBDA.InserSQL2("INSERT INTO ECO_Nada(Cod) VALUES (1)"), [Is].False)
+        Principal.mcBDA.CerrarBDA()
+        Assert.That(Consulta("SELECT COUNT(*) FROM ECO_Hpu_Temp WHERE Cod_Hpu = 2").Rows(0)(0), [Is].EqualTo(0))
+    End Sub
+
     Private Function Consulta(sql As String) As DataTable
         Principal.mcBDA.AbrirBDA()
         Consulta = Principal.mcBDA.dtConsultaBD(sql, False)
