@@ -26,6 +26,7 @@ Public Class FlowProgramTests
 
     <TearDown>
     Public Sub Borra()
+        MyProject.Forms.Form1 = Nothing
         Directory.Delete(carpeta, True)
     End Sub
 
@@ -56,6 +57,10 @@ Public Class FlowProgramTests
     Public Sub StartReadsTheProjectAndChoosesAScenario()
         Assert.That(Principal.Dt_CurvaHPU.Rows.Count, [Is].EqualTo(2))
         Assert.That(Principal.Dt_Bioperiodo.Rows(1)("Nom_Biop"), [Is].EqualTo("Cría"))
+        Using dlg As New DialogHelper() With {.OnDialog = Sub(f) f.Close()}
+            Principal.ElegirEscenario()
+        End Using
+        Assert.That(Principal.CurvasHPUToolStripMenuItem.Enabled, [Is].False)
         Using dlg As New DialogHelper()
             dlg.OnDialog = Sub(f)
                                Dim esc = DirectCast(f, FormEscenario)
