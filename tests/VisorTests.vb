@@ -280,6 +280,18 @@ Public Class VisorTests
     End Sub
 
     <Test>
+    Public Sub AProjectThatFailsToLoadLeavesTheModulesDisabled()
+        Dim f = Arranca(Archivos("mensual.info"))
+        File.WriteAllText(Temp("roto.pry"), "<EGRAF><ARCHIVO>" & Dato("malformado.info") & "</ARCHIVO></EGRAF>")
+        Using dlg As New DialogHelper() With {.OnDialog = DialogHelper.Archivo(Temp("roto.pry"))}
+            f.CargarToolStripMenuItem.PerformClick()
+            Assert.That(dlg.Shown, [Is].EqualTo({Resources.FormatoArchoIncorr}))
+        End Using
+        Assert.That(f.Charter_Add1.Enabled, [Is].False)
+        Assert.That(f.Charter_Resumenes1.Enabled, [Is].False)
+    End Sub
+
+    <Test>
     Public Sub ChartMenuExportsCopiesPrintsAndClears()
         Dim f = Arranca(Archivos("mensual.info"))
         Anyade(f, "Embalse", "Embalse Alto", "Volumen")
