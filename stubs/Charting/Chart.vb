@@ -200,7 +200,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim xr = area.AxisX.ViewRange()
                 Dim xTicks = Ticks(area.AxisX, xr)
                 For Each v In xTicks
-                    Dim px = CSng(area.AxisX.ValueToPixelPosition(v))
+                    Dim px = CSng(area.AxisX.ValueToPixelPosition(v, xr))
                     If area.AxisX.MajorGrid.Enabled AndAlso area.AxisX.MajorGrid.LineDashStyle <> ChartDashStyle.NotSet Then
                         Using pn As New Pen(area.AxisX.MajorGrid.LineColor) With {.DashStyle = DashOf(area.AxisX.MajorGrid.LineDashStyle)}
                             g.DrawLine(pn, px, plotRect.Top, px, plotRect.Bottom)
@@ -218,7 +218,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     If ax.IsSecondary AndAlso Not hasY2 Then Continue For
                     Dim yr = ax.ViewRange()
                     For Each v In Ticks(ax, yr)
-                        Dim py = CSng(ax.ValueToPixelPosition(v))
+                        Dim py = CSng(ax.ValueToPixelPosition(v, yr))
                         If ax.MajorGrid.Enabled AndAlso ax.MajorGrid.LineDashStyle <> ChartDashStyle.NotSet AndAlso (Not ax.IsSecondary OrElse Not area.AxisY.MajorGrid.Enabled) Then
                             Using pn As New Pen(ax.MajorGrid.LineColor) With {.DashStyle = DashOf(ax.MajorGrid.LineDashStyle)}
                                 g.DrawLine(pn, plotRect.Left, py, plotRect.Right, py)
@@ -285,12 +285,13 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Dim col = ColorOf(s)
             Dim pts As New List(Of PointF)
             Dim stacked = IsStacked(s.ChartType)
+            Dim xr = area.AxisX.ViewRange(), yr = ax.ViewRange()
             For i = 0 To s.Points.Count - 1
                 Dim y = If(stacked, StackTop(s, i), s.Points(i).YValues(0))
                 If Double.IsNaN(y) Then pts.Add(PointF.Empty) : Continue For
-                pts.Add(New PointF(CSng(area.AxisX.ValueToPixelPosition(s.Points(i).XValue)), CSng(ax.ValueToPixelPosition(y))))
+                pts.Add(New PointF(CSng(area.AxisX.ValueToPixelPosition(s.Points(i).XValue, xr)), CSng(ax.ValueToPixelPosition(y, yr))))
             Next
-            Dim zero = CSng(ax.ValueToPixelPosition(Math.Max(ax.ViewRange()(0), Math.Min(0, ax.ViewRange()(1)))))
+            Dim zero = CSng(ax.ValueToPixelPosition(Math.Max(yr(0), Math.Min(0, yr(1))), yr))
             Select Case s.ChartType
                 Case SeriesChartType.Column, SeriesChartType.Bar, SeriesChartType.StackedColumn, SeriesChartType.StackedColumn100, SeriesChartType.StackedBar
                     Dim n = Math.Max(1, If(stacked, 1, columns.Count))
@@ -301,7 +302,7 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                         For i = 0 To pts.Count - 1
                             If pts(i).IsEmpty Then Continue For
                             Dim x = pts(i).X - slot * 0.4F + k * w
-                            Dim baseY = If(stacked AndAlso i < s.Points.Count, CSng(ax.ValueToPixelPosition(StackTop(s, i) - s.Points(i).YValues(0))), zero)
+                            Dim baseY = If(stacked AndAlso i < s.Points.Count, CSng(ax.ValueToPixelPosition(StackTop(s, i) - s.Points(i).YValues(0), yr)), zero)
                             Dim rc = New RectangleF(x, Math.Min(pts(i).Y, baseY), w, Math.Abs(baseY - pts(i).Y))
                             g.FillRectangle(br, rc)
                             pointSpots.Add(Tuple.Create(rc, s, i))

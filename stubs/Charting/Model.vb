@@ -413,7 +413,10 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             Return r(0) + (position - PixelStart) / (PixelEnd - PixelStart) * (r(1) - r(0))
         End Function
         Public Function ValueToPixelPosition(value As Double) As Double
-            Dim r = ViewRange()
+            Return ValueToPixelPosition(value, ViewRange())
+        End Function
+        ''' <summary>The same, for a view range worked out once by a caller that places many values.</summary>
+        Friend Function ValueToPixelPosition(value As Double, r As Double()) As Double
             Return PixelStart + (value - r(0)) / (r(1) - r(0)) * (PixelEnd - PixelStart)
         End Function
     End Class
