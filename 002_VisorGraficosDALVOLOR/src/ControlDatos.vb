@@ -37,6 +37,8 @@ Public Class ControlDatos
         Public CodFecha As Integer
         Public Etiquetas As String()
         Public Leyenda As String()
+        ''' <summary>The LEYENDA entries as the chart takes them, worked out once by DameLeyendaX.</summary>
+        Public Entradas As Object()
         Public ReadOnly Nombres As New List(Of String())
         Public ReadOnly Codigos As New List(Of Integer())
         Public ReadOnly ValoresX As New List(Of Double)
@@ -282,13 +284,14 @@ Public Class ControlDatos
     ''' <summary>The row's LEYENDA entries as the chart takes them, by the file's date code.</summary>
     Public Function DameLeyendaX(ByVal fila As Integer) As Object()
         Dim a = ArchivoDeFila(fila)
-        Return a.Leyenda.Select(Function(x) Entrada(x, a.CodFecha)).ToArray()
+        If a.Entradas Is Nothing Then a.Entradas = a.Leyenda.Select(Function(x) Entrada(x, a.CodFecha)).ToArray()
+        Return a.Entradas
     End Function
 
     ''' <summary>For each grouping of DameTitulosAcumula, the key of each point as a plain number.</summary>
     Public Function DameLeySeparX(ByVal fila As Integer) As String(,)
+        Dim x = DameLeyendaX(fila)
         Dim a = ArchivoDeFila(fila)
-        Dim x = DameLeyendaX(fila + If(a Is mObservados, mResultados.Valores.Count, 0))
         Dim n = Agrupaciones(a.CodFecha).Length
         Dim claves(n - 1, x.Length - 1) As String
         For i = 0 To x.Length - 1
