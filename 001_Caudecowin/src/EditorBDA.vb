@@ -5,12 +5,10 @@ Imports Mono.Data.Sqlite
 ''' statement that changes data goes through DialectoJet, which speaks Jet's SQL to SQLite.
 ''' </summary>
 Public Class EditorBDA
-    Private ReadOnly msRutaBD As String
     Private ReadOnly mConexion As SqliteConnection
 
     Public Sub New(ByVal rutaBD As String, ByVal tipo As Integer)
-        msRutaBD = rutaBD.Replace("\"c, IO.Path.DirectorySeparatorChar)
-        mConexion = New SqliteConnection("Data Source=" & msRutaBD & ";FailIfMissing=True")
+        mConexion = New SqliteConnection("Data Source=" & rutaBD.Replace("\"c, IO.Path.DirectorySeparatorChar) & ";FailIfMissing=True")
     End Sub
 
     Public Sub AbrirBDA()
@@ -46,16 +44,9 @@ Public Class EditorBDA
     End Function
 
     Public Function dtConsultaBD(ByVal sql As String, ByVal bEsquema As Boolean) As DataTable
-        Try
-            Dim dt As New DataTable
-            Using da As New SqliteDataAdapter(sql, mConexion)
-                da.Fill(dt)
-            End Using
-            Return dt
-        Catch ex As Exception
-            MsgBox(ex.Message & vbNewLine & sql, MsgBoxStyle.Critical, My.Resources.Atencion)
-            Return Nothing
-        End Try
+        Dim ds As DataSet = dtsetConsultaBD(sql, "Consulta")
+        If ds Is Nothing Then Return Nothing
+        Return ds.Tables(0)
     End Function
 
     Public Function dtsetConsultaBD(ByVal sql As String, ByVal tabla As String) As DataSet
