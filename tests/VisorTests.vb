@@ -145,6 +145,38 @@ Public Class VisorTests
     End Sub
 
     <Test>
+    Public Sub ObservedSeriesIsGroupedLikeTheResults()
+        Dim f = Arranca("<Visor><ARCHIVO>" & Dato("diario.info") & "</ARCHIVO><ARCHIVO2>" & Dato("observado.info") & "</ARCHIVO2></Visor>")
+        Anyade(f, "Río Alto")
+        f.TB_Menus.SelectedTab = f.TP_Analisis
+        f.Charter_Analisis1.CB_Fexas.SelectedIndex = 2
+        f.Charter_Analisis1.CB_Agrupac.SelectedIndex = 0
+        f.Charter_Analisis1.BT_Mostrar.PerformClick()
+        f.TB_Menus.SelectedTab = f.TP_Observados
+        Dim obs = f.Charter_Observados1
+        Elige(obs.CB_S8, "Embalse")
+        Elige(obs.CB_S7, "Embalse Alto")
+        Elige(obs.CB_S6, "Volumen observado")
+        obs.BT_Add.PerformClick()
+        Dim puntos = Grafico(f).Series(1).Points
+        Assert.That(puntos.Select(Function(p) Date.FromOADate(p.XValue).Year), [Is].EqualTo({1990, 1991}))
+        Assert.That(puntos(0).YValues(0), [Is].EqualTo(48 + 57 + 63.6).Within(0.001))
+    End Sub
+
+    <Test>
+    Public Sub ARejectedObservedFileLeavesTheProjectSavable()
+        Dim f = Arranca("<ARCHIVO>" & Dato("mensual.info") & "</ARCHIVO>")
+        Using dlg As New DialogHelper() With {.OnDialog = DialogHelper.Archivo(Dato("malformado.info"))}
+            f.DatosObservadosToolStripMenuItem.PerformClick()
+            Assert.That(dlg.Shown, [Is].EqualTo({Resources.ObserIncorr}))
+        End Using
+        Using dlg As New DialogHelper() With {.OnDialog = DialogHelper.Archivo(Temp("p.pry"))}
+            f.GuardarToolStripMenuItem.PerformClick()
+        End Using
+        Assert.That(File.ReadAllText(Temp("p.pry")), Does.Contain("mensual.info").And.Not.Contain("malformado"))
+    End Sub
+
+    <Test>
     Public Sub EditionRenamesAndRestylesASeries()
         Dim f = Arranca(Archivos("mensual.info"))
         Anyade(f, "Embalse", "Embalse Alto", "Volumen")
@@ -393,6 +425,11 @@ Public Class VisorTests
         Elige(f.Charter_Add1.CB_S7, "Garantía")
         f.Charter_Add1.BT_Anyadir.PerformClick()
         Assert.That(Grafico(f).Series(0).Points.Select(Function(p) p.XValue), [Is].EqualTo({0.5, 1, 2, 5, 10}))
+        f.TB_Menus.SelectedTab = f.TP_Edition
+        f.Charter_Edicion1.CB_Series.SelectedIndex = 0
+        f.Charter_Edicion1.TB_Nombre.Text = "Garantía Alto"
+        f.Charter_Edicion1.BT_Guardar.PerformClick()
+        Assert.That(Grafico(f).Series.Select(Function(s) s.Name & s.ChartType.ToString()), [Is].EqualTo({"Garantía AltoLine"}))
     End Sub
 
     <Test>

@@ -88,7 +88,7 @@ Public Class Charter_Edicion
             Else
                 ' In Simrisk mode the type combo is hidden, and the series keeps its current chart
                 ' type.
-                tipografico = GrafPrincipal.Chart1.Series.Item(TB_Nombre.Text).ChartType
+                tipografico = GrafPrincipal.Chart1.Series.Item(CB_Series.SelectedIndex).ChartType
             End If
 
             'Traduce el tipo de línea, si lo hay:

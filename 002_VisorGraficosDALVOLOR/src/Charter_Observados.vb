@@ -530,18 +530,19 @@ Public Class Charter_Observados
         With openFileDialog
             .Title = My.Resources.AbrirArchiv
             If .ShowDialog() = DialogResult.OK Then
-                GrafPrincipal.Arch2 = .FileName
+                LectorDatos.RutaArchivResult(1) = .FileName
             Else
                 Exit Sub
             End If
         End With
 
         ' The file path is assigned first and LecturaCorrecta is checked afterwards. The dropdowns
-        ' are rebuilt only when it reports success, and a cancelled dialog changes nothing.
-        LectorDatos.RutaArchivResult(1) = GrafPrincipal.Arch2
+        ' are rebuilt, and the path kept for the project, only when it reports success, and a
+        ' cancelled dialog changes nothing.
         If Not LectorDatos.LecturaCorrecta Then
             MsgBox(My.Resources.ObserIncorr, MsgBoxStyle.Information, My.Resources.Atencion)
         Else
+            GrafPrincipal.Arch2 = openFileDialog.FileName
             Charter_Observados_Load()
             LL_Observados.Visible = False
             BT_Add.Visible = True

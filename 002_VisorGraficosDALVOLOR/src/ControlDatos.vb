@@ -70,7 +70,8 @@ Public Class ControlDatos
         End Set
     End Property
 
-    ''' <summary>Reads each file set since the last read; whether every one of them reads.</summary>
+    ''' <summary>Reads each file set since the last read; whether the results file reads. An observed
+    ''' file that fails gives False for that read only.</summary>
     Public ReadOnly Property LecturaCorrecta() As Boolean
         Get
             If mbNueva(0) Then
@@ -103,12 +104,8 @@ Public Class ControlDatos
                 mbNueva(1) = False
                 Dim leido = Leer(msRutas(1))
                 If leido IsNot Nothing AndAlso Not leido.TieneFecha Then leido.CodFecha = CodFecha
-                If leido Is Nothing OrElse Not EntradasValidas(leido.Leyenda, leido.CodFecha) Then
-                    mbCorrecta = False
-                    Return False
-                End If
+                If leido Is Nothing OrElse Not EntradasValidas(leido.Leyenda, leido.CodFecha) Then Return False
                 mObservados = leido
-                mbCorrecta = True
             End If
             Return mbCorrecta
         End Get
@@ -292,7 +289,7 @@ Public Class ControlDatos
     Public Function DameLeySeparX(ByVal fila As Integer) As String(,)
         Dim x = DameLeyendaX(fila)
         Dim a = ArchivoDeFila(fila)
-        Dim n = Agrupaciones(a.CodFecha).Length
+        Dim n = Agrupaciones(CodFecha).Length
         Dim claves(n - 1, x.Length - 1) As String
         For i = 0 To x.Length - 1
             If TypeOf x(i) Is Date Then
