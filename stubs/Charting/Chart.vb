@@ -110,12 +110,21 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                 Dim isDate = Series.Any(Function(s) s.XValueType = ChartValueType.DateTime OrElse s.XValueType = ChartValueType.Date)
                 If isDate OrElse (ax.LabelStyle.Format <> "" AndAlso Not ax.LabelStyle.Format.Contains("#") AndAlso Not ax.LabelStyle.Format.StartsWith("N")) Then
                     Try
-                        Return Date.FromOADate(v).ToString(If(ax.LabelStyle.Format = "", "d", ax.LabelStyle.Format))
+                        Return Date.FromOADate(v).ToString(If(ax.LabelStyle.Format <> "", ax.LabelStyle.Format, DateFormat(ax.IntervalType)))
                     Catch ex As Exception
                     End Try
                 End If
             End If
             Return v.ToString(If(ax.LabelStyle.Format = "" OrElse ax.IsX, "G5", ax.LabelStyle.Format))
+        End Function
+
+        ''' <summary>The date format of an axis that sets none, by its interval type.</summary>
+        Private Shared Function DateFormat(t As DateTimeIntervalType) As String
+            Select Case t
+                Case DateTimeIntervalType.Years : Return "yyyy"
+                Case DateTimeIntervalType.Months : Return "MMMM yyyy"
+                Case Else : Return "d"
+            End Select
         End Function
 
         ''' <summary>Draws the chart into g within bounds, and keeps the geometry for HitTest.</summary>
@@ -452,7 +461,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         End Function
     End Class
 
-    ''' <summary>Saves and loads a chart's series, points and styles as XML.</summary>
+    ''' <summary>Saves and loads a chart's series, points and styles, its titles and its first area's
+    ''' axis titles and label formats, as XML.</summary>
     Public Class ChartSerializer
         Private ReadOnly chart As Chart
         Public Content As SerializationContents = SerializationContents.Default
@@ -489,9 +499,28 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     Next
                     w.WriteEndElement()
                 Next
+                For Each t In chart.Titles
+                    w.WriteStartElement("Title")
+                    w.WriteAttributeString("Text", t.Text)
+                    w.WriteAttributeString("Font", fonts.ConvertToInvariantString(t.Font))
+                    w.WriteEndElement()
+                Next
+                For Each ax In Axes()
+                    w.WriteStartElement("Axis")
+                    w.WriteAttributeString("Title", ax.Title)
+                    w.WriteAttributeString("TitleFont", fonts.ConvertToInvariantString(ax.TitleFont))
+                    w.WriteAttributeString("Format", ax.LabelStyle.Format)
+                    w.WriteEndElement()
+                Next
                 w.WriteEndElement()
             End Using
         End Sub
+        Private Shared ReadOnly fonts As TypeConverter = TypeDescriptor.GetConverter(GetType(Font))
+        Private Function Axes() As Axis()
+            If chart.ChartAreas.Count = 0 Then Return {}
+            Dim a = chart.ChartAreas(0)
+            Return {a.AxisX, a.AxisY, a.AxisX2, a.AxisY2}
+        End Function
         Public Sub Load(stream As Stream)
             Dim inv = Globalization.CultureInfo.InvariantCulture
             Dim doc As New XmlDocument()
@@ -517,6 +546,18 @@ Namespace System.Windows.Forms.DataVisualization.Charting
                     s.Points.Add(p)
                 Next
                 chart.Series.Add(s)
+            Next
+            chart.Titles.Clear()
+            For Each e As XmlElement In doc.DocumentElement.SelectNodes("Title")
+                chart.Titles.Add(e.GetAttribute("Text")).Font = CType(fonts.ConvertFromInvariantString(e.GetAttribute("Font")), Font)
+            Next
+            Dim axs = Axes()
+            Dim nodes = doc.DocumentElement.SelectNodes("Axis")
+            For i = 0 To Math.Min(axs.Length, nodes.Count) - 1
+                Dim e = CType(nodes(i), XmlElement)
+                axs(i).Title = e.GetAttribute("Title")
+                axs(i).TitleFont = CType(fonts.ConvertFromInvariantString(e.GetAttribute("TitleFont")), Font)
+                axs(i).LabelStyle.Format = e.GetAttribute("Format")
             Next
         End Sub
     End Class

@@ -83,12 +83,14 @@ Namespace System.Windows.Forms.DataVisualization.Charting
     Public Class DataPointCollection
         Inherits Collection(Of DataPoint)
         Friend Series As Series
-        ''' <summary>A Date x becomes its OLE date, a number stays a number, any other x becomes the
-        ''' point's label with its position as X; a String y is read as a number.</summary>
+        ''' <summary>A Date x becomes its OLE date (and makes an Auto series DateTime), a number stays
+        ''' a number, any other x becomes the point's label with its position as X; a String y is
+        ''' read as a number.</summary>
         Public Function AddXY(x As Object, y As Object) As Integer
             Dim p As New DataPoint()
             If TypeOf x Is Date Then
                 p.XValue = CDate(x).ToOADate()
+                If Series IsNot Nothing AndAlso Series.XValueType = ChartValueType.Auto Then Series.XValueType = ChartValueType.DateTime
             ElseIf x IsNot Nothing AndAlso TypeOf x IsNot String AndAlso IsNumeric(x) Then
                 p.XValue = CDbl(x)
             Else
@@ -264,7 +266,8 @@ Namespace System.Windows.Forms.DataVisualization.Charting
         Public Enabled As Boolean = True
     End Class
 
-    ''' <summary>The part of an axis in view: Position and Size, NaN while the whole axis shows.</summary>
+    ''' <summary>The part of an axis in view: Position and Size, NaN while the whole axis shows.
+    ''' Zoom keeps the view within the axis' minimum and maximum.</summary>
     Public Class AxisScaleView
         Friend Axis As Axis
         Private mPosition As Double = Double.NaN
@@ -292,8 +295,11 @@ Namespace System.Windows.Forms.DataVisualization.Charting
             End Get
         End Property
         Public Sub Zoom(viewStart As Double, viewEnd As Double)
-            mPosition = Math.Min(viewStart, viewEnd)
-            Size = Math.Abs(viewEnd - viewStart)
+            Dim lo = Math.Max(Math.Min(viewStart, viewEnd), Axis.Minimum)
+            Dim hi = Math.Min(Math.Max(viewStart, viewEnd), Axis.Maximum)
+            If hi <= lo Then Return
+            mPosition = lo
+            Size = hi - lo
         End Sub
         Public Sub ZoomReset()
             ZoomReset(1)
