@@ -60,6 +60,16 @@ Public Class VisorTests
         f.Charter_Add1.BT_Anyadir.PerformClick()
     End Sub
 
+    ''' <summary>Picks the observed volume in the observed-data panel and presses Añadir.</summary>
+    Private Sub AnyadeObservado(f As Form1)
+        f.TB_Menus.SelectedTab = f.TP_Observados
+        Dim obs = f.Charter_Observados1
+        Elige(obs.CB_S8, "Embalse")
+        Elige(obs.CB_S7, "Embalse Alto")
+        Elige(obs.CB_S6, "Volumen observado")
+        obs.BT_Add.PerformClick()
+    End Sub
+
     Private Shared Function Grafico(f As Form1) As Chart
         Return f.Charter_Grafico1.Chart1
     End Function
@@ -132,12 +142,7 @@ Public Class VisorTests
         Using dlg As New DialogHelper() With {.OnDialog = DialogHelper.Archivo(Dato("observado.info"))}
             f.DatosObservadosToolStripMenuItem.PerformClick()
         End Using
-        f.TB_Menus.SelectedTab = f.TP_Observados
-        Dim obs = f.Charter_Observados1
-        Elige(obs.CB_S8, "Embalse")
-        Elige(obs.CB_S7, "Embalse Alto")
-        Elige(obs.CB_S6, "Volumen observado")
-        obs.BT_Add.PerformClick()
+        AnyadeObservado(f)
         Dim serie = Grafico(f).Series(0)
         Assert.That(serie.ChartType, [Is].EqualTo(SeriesChartType.Point))
         Assert.That(serie.Points.Count, [Is].EqualTo(12))
@@ -152,12 +157,7 @@ Public Class VisorTests
         f.Charter_Analisis1.CB_Fexas.SelectedIndex = 2
         f.Charter_Analisis1.CB_Agrupac.SelectedIndex = 0
         f.Charter_Analisis1.BT_Mostrar.PerformClick()
-        f.TB_Menus.SelectedTab = f.TP_Observados
-        Dim obs = f.Charter_Observados1
-        Elige(obs.CB_S8, "Embalse")
-        Elige(obs.CB_S7, "Embalse Alto")
-        Elige(obs.CB_S6, "Volumen observado")
-        obs.BT_Add.PerformClick()
+        AnyadeObservado(f)
         Dim puntos = Grafico(f).Series(1).Points
         Assert.That(puntos.Select(Function(p) Date.FromOADate(p.XValue).Year), [Is].EqualTo({1990, 1991}))
         Assert.That(puntos(0).YValues(0), [Is].EqualTo(48 + 57 + 63.6).Within(0.001))
