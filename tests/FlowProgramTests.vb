@@ -47,6 +47,17 @@ Public Class FlowProgramTests
         Assert.That(Consulta("SELECT COUNT(*) FROM ECO_Hpu_Temp WHERE Cod_Hpu = 2").Rows(0)(0), [Is].EqualTo(0))
     End Sub
 
+    ''' <summary>Runs a step under a culture that writes decimals with a comma.</summary>
+    Friend Shared Sub EnEspanol(paso As Action)
+        Dim antes = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("es-ES")
+        Try
+            paso()
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = antes
+        End Try
+    End Sub
+
     Private Function Consulta(sql As String) As DataTable
         Principal.mcBDA.AbrirBDA()
         Consulta = Principal.mcBDA.dtConsultaBD(sql, False)
@@ -96,7 +107,7 @@ Public Class FlowProgramTests
             f.Show()
             Assert.That(f.TB_NoDAtos.Text, [Is].EqualTo("-999"))
             Assert.That(f.CB_Simges.Checked, [Is].True)
-            f.TB_CUQ.Text = "2.5"
+            f.TB_CUQ.Text = "2,5"
             f.CB_Etap.SelectedIndex = 1
             f.CB_Simges.Checked = False
             Dim fuera = Path.Combine(Path.GetTempPath(), "Q_" & Guid.NewGuid().ToString("N") & ".txt")
@@ -108,15 +119,18 @@ Public Class FlowProgramTests
             Assert.That(File.Exists(Path.Combine(carpeta, Path.GetFileName(fuera))), [Is].True)
             Assert.That(f.TB_Caudales.Text, [Is].EqualTo(Path.GetFileName(fuera)))
             f.CB_Estadísticos.Checked = True
-            DirectCast(f.DG_Estadísticos.DataSource, DataTable).Rows(0)("Info_Num") = 25
-            f.Close()
+            Dim tabla = DirectCast(f.DG_Estadísticos.DataSource, DataTable)
+            tabla.Rows(0)("Info_Num") = 25
+            tabla.Rows(2)("Info_Num") = 92.5
+            tabla.Rows.Add()
+            EnEspanol(AddressOf f.Close)
             Assert.That(f.Visible, [Is].False)
         End Using
         Assert.That(Consulta("SELECT Info_Num FROM ECO_Tools WHERE Cod_Tool = 0 AND Cod_Info = 1").Rows(0)(0), [Is].EqualTo(2.5))
         Assert.That(Consulta("SELECT Info_Num FROM ECO_Tools WHERE Cod_Tool = 4 AND Cod_Info = 1").Rows(0)(0), [Is].EqualTo(1))
         Assert.That(Consulta("SELECT Info_Text FROM ECO_Tools WHERE Cod_Tool = 5 AND Cod_Info = 0").Rows(0)(0), [Is].EqualTo("NoSimges"))
         Dim percentiles = Consulta("SELECT Info_Num FROM ECO_Tools WHERE Cod_Tool = 7 ORDER BY Cod_Info")
-        Assert.That(percentiles.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))), [Is].EqualTo({25, 50, 90}))
+        Assert.That(percentiles.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))), [Is].EqualTo({25, 50, 92.5}))
     End Sub
 
     <Test>
@@ -157,12 +171,16 @@ Public Class FlowProgramTests
             Clipboard.SetText("1" & vbTab & "0.1" & vbLf & "2" & vbTab & "0.2" & vbLf)
             f.BT_PortPapeles.PerformClick()
             Assert.That(Principal.Dt_CurvaHPUTemp.Rows(1)("Valor_Hpu"), [Is].EqualTo(0.2))
-            f.Close()
+            f.ComboBox1.SelectedIndex = 1
+            Principal.Dt_CurvaHPUTemp.Rows(0)("Valor_Hpu") = 0.25
+            EnEspanol(AddressOf f.Close)
             Assert.That(f.Visible, [Is].False)
         End Using
         Dim puntos = Consulta("SELECT Caudal, Valor_Hpu FROM ECO_Hpu_Temp WHERE Cod_Hpu = 1 AND CodEscenario = 1 ORDER BY Caudal")
         Assert.That(puntos.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))), [Is].EqualTo({1, 2, 5, 10, 20}))
         Assert.That(Consulta("SELECT COUNT(*) FROM ECO_Hpu_Temp WHERE CodEscenario = 2").Rows(0)(0), [Is].EqualTo(3))
+        puntos = Consulta("SELECT Valor_Hpu FROM ECO_Hpu_Temp WHERE Cod_Hpu = 2 AND CodEscenario = 1 ORDER BY Caudal")
+        Assert.That(puntos.Rows.Cast(Of DataRow).Select(Function(r) CDbl(r(0))), [Is].EqualTo({0.25, 0.6, 0.9}))
     End Sub
 
     <Test>
@@ -173,6 +191,7 @@ Public Class FlowProgramTests
             Assert.That(f.Chart1.Series(0).Points.Select(Function(p) p.AxisLabel).First(), [Is].EqualTo("Oct"))
             Principal.Dt_CurvaBiop.Rows(0)("Valor_Biop") = 7
             Principal.Dt_CurvaBiop.Rows(1)("Valor_Biop") = 1
+            f.ComboBox_Biop.SelectedIndex = 0
             f.Close()
         End Using
         Dim meses = Consulta("SELECT Mes, Valor_Biop FROM ECO_Biop_Temp WHERE Cod_Biop = 2 AND CodEscenario = 1 ORDER BY Mes")

@@ -1,6 +1,8 @@
 Imports System.Windows.Forms.DataVisualization.Charting
 Public Class Form_CurvHpu
     Dim verifica As Boolean
+    ' The combo index of the curve in the grid, which GuardarDatosHpuTemp saves.
+    Dim IndMostrado As Integer = -1
 #Region "Constructores"
     Public Sub New()
 
@@ -9,6 +11,7 @@ Public Class Form_CurvHpu
             InitializeComponent()
         Catch ex As Exception
             Me.Close()
+            Throw
         End Try
     End Sub
 #End Region
@@ -42,8 +45,8 @@ Public Class Form_CurvHpu
 
 #Region "Funciones del formulario"
     ''' <summary>
-    ''' Click comes before the new item is picked, so SelectedIndex still points at the curve being
-    ''' left, and its points are saved before the next curve loads.
+    ''' Click comes before the new item is picked, so the points of the curve being left are saved
+    ''' before the next curve loads.
     ''' </summary>
     Private Sub ComboBox1_Click(sender As Object, e As EventArgs) Handles ComboBox1.Click
         Call GuardarDatosHpuTemp()
@@ -51,7 +54,11 @@ Public Class Form_CurvHpu
 
     Private Sub ComboBox1_SelectedIndexChanged(sender As Object, e As EventArgs) Handles ComboBox1.SelectedIndexChanged
         Dim k, Ind As Integer
+        ' A key or the wheel picks another curve with no Click, so the curve shown until now is
+        ' saved here too.
+        Call GuardarDatosHpuTemp()
         Ind = Me.ComboBox1.SelectedIndex
+        IndMostrado = Ind
         k = Form1.Dt_CurvaHPU.Rows(Ind)("Cod_Hpu")
         Form1.mcBDA.AbrirBDA()
         Form1.Dt_CurvaHPUTemp = Form1.mcBDA.dtConsultaBD("SELECT ECO_Hpu_Temp.Cod_Hpu, ECO_Hpu_Temp.Caudal, ECO_Hpu_Temp.Valor_Hpu " & _
@@ -82,7 +89,7 @@ Public Class Form_CurvHpu
         Dim veces As String = 0
         Dim SQL_cmd As String = ""
         Dim Ind As Integer
-        Ind = Me.ComboBox1.SelectedIndex
+        Ind = IndMostrado
         If Ind = -1 Then Exit Sub
 
         Dim Id_Hpu As Integer
@@ -110,7 +117,7 @@ Public Class Form_CurvHpu
         Form1.mcBDA.AbrirBDA()
         For Each row As DataRow In DT_Temp.Rows
             SQL_cmd = "INSERT INTO ECO_Hpu_Temp(CodEscenario, Cod_Hpu, Caudal, Valor_Hpu) VALUES ("
-            SQL_cmd = SQL_cmd & Form1.miEscenario & ", " & Id_Hpu & ", " & row("Caudal") & " ," & row("Valor_Hpu") & ")"
+            SQL_cmd = SQL_cmd & Form1.miEscenario & ", " & Id_Hpu & ", " & Str(row("Caudal")) & " ," & Str(row("Valor_Hpu")) & ")"
             resultado = Form1.mcBDA.InserSQL2(SQL_cmd)
             veces = veces + 1
         Next
@@ -208,7 +215,7 @@ salida:
             Me.Chart1.Series(0).Points.AddXY(fila("Caudal"), fila("Valor_Hpu"))
         Next
         Me.Chart1.ChartAreas("ChartArea1").AxisX.Title = "Caudal"
-        Dim myFont = New System.Drawing.Font("Comic Sanz MS", 8, FontStyle.Bold)
+        Dim myFont = New System.Drawing.Font("Comic Sans MS", 8, FontStyle.Bold)
         Me.Chart1.ChartAreas("ChartArea1").AxisX.TitleFont = myFont
 
         Me.Chart1.ChartAreas("ChartArea1").AxisY.Title = "Valor HPU"

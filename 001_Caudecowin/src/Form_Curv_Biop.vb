@@ -1,12 +1,15 @@
 Public Class Form_Curv_Biop
     Friend Cls_FE2 As FuncionesEspeciales
     Dim verifica As Boolean
+    ' The combo index of the bioperiod in the grid, which GuardarDatosTemp saves.
+    Dim IndMostrado As Integer = -1
 
     Public Sub New()
         Try
             InitializeComponent() 'llama el diseño del formulário
         Catch ex As Exception
             Me.Close()
+            Throw
         End Try
     End Sub
 
@@ -41,8 +44,8 @@ Public Class Form_Curv_Biop
     End Sub
 
     ''' <summary>
-    ''' At click time SelectedIndex still points to the bioperiod shown in the grid, so its edits
-    ''' are saved before another one is loaded.
+    ''' Click comes before another bioperiod is picked, so the edits of the one shown in the grid are
+    ''' saved before another one is loaded.
     ''' </summary>
     Private Sub ComboBox_Biop_Click(sender As Object, e As EventArgs) Handles ComboBox_Biop.Click
         Call GuardarDatosTemp()
@@ -50,7 +53,11 @@ Public Class Form_Curv_Biop
 
     Private Sub ComboBox_Biop_SelectedIndexChanged_1(sender As System.Object, e As System.EventArgs) Handles ComboBox_Biop.SelectedIndexChanged
         'se cambia el indice y se pasan los datos al datagridview
+        ' A key or the wheel picks another bioperiod with no Click, so the one shown until now is
+        ' saved here too.
+        Call GuardarDatosTemp()
         Dim Indice As Integer = ComboBox_Biop.SelectedIndex
+        IndMostrado = Indice
         Dim CodBiop As Integer
         ' This works only because the items were inserted in Dt_Bioperiodo row order at load.
         CodBiop = Form1.Dt_Bioperiodo.Rows(Indice)("Cod_Biop")
@@ -141,7 +148,7 @@ Public Class Form_Curv_Biop
         Dim Row As DataRow
         'Se ve de que bioperiodo se trata 
         Form1.Dt_Bioperiodo.AcceptChanges()
-        index = ComboBox_Biop.SelectedIndex
+        index = IndMostrado
         If index = -1 Then Exit Sub
         CodBiop = Form1.Dt_Bioperiodo.Rows(index)("Cod_Biop")
         'Se verifica que no haya ningun campo en blanco en las celdas del datagrid
@@ -246,9 +253,9 @@ Public Class Form_Curv_Biop
         Form1.mcBDA.AbrirBDA()
 
         Dim TDataTable As DataTable
-        ' Needs at least 12 rows returned in Mes order 1 to 12. Rows(9) to Rows(11) are Oct to
-        ' Dec, and column index 3 is taken as the value.
-        TDataTable = Form1.mcBDA.dtConsultaBD("SELECT ECO_Biop_Temp.* FROM ECO_Biop_Temp WHERE (((ECO_Biop_Temp.Cod_Biop)=" & Ind & ") AND (ECO_Biop_Temp.CodEscenario)=" & Form1.miEscenario & ");", False)
+        ' Needs at least 12 rows, ordered by Mes 1 to 12. Rows(9) to Rows(11) are Oct to Dec, and
+        ' column index 3 is taken as the value.
+        TDataTable = Form1.mcBDA.dtConsultaBD("SELECT ECO_Biop_Temp.* FROM ECO_Biop_Temp WHERE (((ECO_Biop_Temp.Cod_Biop)=" & Ind & ") AND (ECO_Biop_Temp.CodEscenario)=" & Form1.miEscenario & ") ORDER BY ECO_Biop_Temp.Mes;", False)
         Form1.mcBDA.CerrarBDA()
 
         'Se dibuja el grafico, se ponen los titulos y ejes'
@@ -285,7 +292,7 @@ Public Class Form_Curv_Biop
             Chart1.Series.Item(0).Points.AddXY(mes(ii), TDataTable.Rows(ii - 1)(3))
         Next
         Chart1.ChartAreas("ChartArea1").AxisX.Title = "Mes"
-        Dim Letra As New Font("Comic Sanz MS", 8, FontStyle.Bold)
+        Dim Letra As New Font("Comic Sans MS", 8, FontStyle.Bold)
 
         Chart1.ChartAreas("ChartArea1").AxisX.TitleFont = Letra
 

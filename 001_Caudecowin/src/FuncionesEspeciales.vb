@@ -2,7 +2,7 @@ Class FuncionesEspeciales
 
 
     Public Function PegarTablaDePortapapeles(ByRef xTabla As DataGridView, ByRef dtOrig As DataTable)
-        ' Any error ends the paste silently, and cells already written keep their new values.
+        ' Any error ends the paste with a message, and cells already written keep their new values.
         Try
             With xTabla
                 'Comprobamos si el portapapeles tiene texto.
@@ -17,14 +17,14 @@ Class FuncionesEspeciales
                     Dim Lineas() As String
                     Dim Celdas() As String
                     'Rompemos el texto por filas.
-                    Lineas = Split(CopiadoDeExcel, vbLf)
+                    Lineas = Split(Replace(CopiadoDeExcel, vbCrLf, vbLf), vbLf)
 
                     'Agregar filas necesarias
                     If Lineas.Count > dtOrig.Rows.Count Then
                         Dim nuevasfilas As Integer = Lineas.Count - dtOrig.Rows.Count
                         ' A trailing line feed leaves an empty last piece that is skipped below,
-                        ' so one row fewer is added: 3 pieces over 1 existing row add 1 row.
-                        For i As Integer = 0 To nuevasfilas - 2
+                        ' so one row fewer is added then: 3 pieces over 1 existing row add 1 row.
+                        For i As Integer = 0 To nuevasfilas - If(Lineas.Last = "", 2, 1)
                             dtOrig.Rows.Add()
                         Next
                     End If
@@ -64,7 +64,7 @@ Class FuncionesEspeciales
             End With
 
         Catch ex As Exception
-
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Atencion)
         End Try
     End Function
 

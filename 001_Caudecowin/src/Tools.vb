@@ -98,9 +98,11 @@ Public Class Tools
             Form1.mcBDA.InserSQL("DELETE ECO_Tools.* FROM ECO_Tools WHERE (((ECO_Tools.Cod_Tool)=7));")
             ' AcceptChanges runs first so rows deleted in the grid drop out of Rows, since reading
             ' a deleted row's Info_Num would throw. All Cod_Tool 7 rows are then deleted and
-            ' reinserted with Cod_Info renumbered 0..n-1 in the current row order.
+            ' reinserted with Cod_Info numbered by the current row order; a row left blank is
+            ' not stored.
             For iRow = 0 To Dt_Percentiles.Rows.Count - 1
-                Form1.mcBDA.InserSQL2("INSERT INTO ECO_Tools(Cod_Tool, Cod_Info, Etiqueta, Info_Num) VALUES (7, " & iRow & ", 'ESTADISTICO', " & Dt_Percentiles.Rows(iRow).Item("Info_Num") & ")")
+                If IsDBNull(Dt_Percentiles.Rows(iRow).Item("Info_Num")) Then Continue For
+                Form1.mcBDA.InserSQL2("INSERT INTO ECO_Tools(Cod_Tool, Cod_Info, Etiqueta, Info_Num) VALUES (7, " & iRow & ", 'ESTADISTICO', " & Str(Dt_Percentiles.Rows(iRow).Item("Info_Num")) & ")")
 
             Next
             Form1.mcBDA.CerrarBDA()
@@ -126,7 +128,8 @@ Public Class Tools
 
     Private Sub Tools_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         ' Commits any pending cell edit first so that a non-numeric percentile raises DataError
-        ' and sets errorDG before the flag is checked.
+        ' and sets errorDG before the flag is checked; an error already corrected is forgotten.
+        errorDG = False
         DG_Estadísticos.CommitEdit(DataGridViewDataErrorContexts.Commit)
         If errorDG = True Then
             ' The flag is reset so the next close attempt validates afresh; the close is cancelled
@@ -230,13 +233,13 @@ Public Class Tools
 
     Public Sub GuardaGenerales()
         Form1.mcBDA.AbrirBDA()
-        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & TB_CUQ.Text &
+        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_CUQ.Text)) &
         " WHERE (((ECO_Tools.Cod_Tool)=0) AND ((ECO_Tools.Cod_Info)=1));")
-        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & TB_QUL.Text &
+        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_QUL.Text)) &
         " WHERE (((ECO_Tools.Cod_Tool)=0) AND ((ECO_Tools.Cod_Info)=2));")
-        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & TB_NoDAtos.Text &
+        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_NoDAtos.Text)) &
         " WHERE (((ECO_Tools.Cod_Tool)=1) AND ((ECO_Tools.Cod_Info)=1));")
-        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & TB_NMax.Text &
+        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_NMax.Text)) &
         " WHERE (((ECO_Tools.Cod_Tool)=2) AND ((ECO_Tools.Cod_Info)=1));")
         Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & CB_Resultados.SelectedIndex &
         " WHERE (((ECO_Tools.Cod_Tool)=3) AND ((ECO_Tools.Cod_Info)=1));")
@@ -305,10 +308,11 @@ Public Class Tools
                         ' exists or the user agrees to replace it.
                         If Not My.Computer.FileSystem.FileExists(Form1.msDirEsc & "\" & Path.GetFileName(.FileName)) Then
                             Try
-                                ' If the copy throws, the text box keeps its previous value.
+                                ' If the copy throws, the user is told and the text box keeps its previous value.
                                 File.Copy(.FileName, Form1.msDirEsc & "\" & Path.GetFileName(.FileName), True)
                                 TextBox.Text = Path.GetFileName(.FileName)
                             Catch ex As Exception
+                                MsgBox(ex.Message, , My.Resources.Atencion)
                             End Try
                         Else
                             iRespuesta = MsgBox(My.Resources.ReemplazarArchivo, vbYesNo, My.Resources.Reemplazar_Titulo)
@@ -317,6 +321,7 @@ Public Class Tools
                                     File.Copy(.FileName, Form1.msDirEsc & "\" & Path.GetFileName(.FileName), True)
                                     TextBox.Text = Path.GetFileName(.FileName)
                                 Catch ex As Exception
+                                    MsgBox(ex.Message, , My.Resources.Atencion)
                                 End Try
                             Else
                                 TextBox.Text = ""
