@@ -27,7 +27,8 @@ Public Class GescalTests
                 Assert.That(filas.Count, [Is].EqualTo(0))
 
                 File.WriteAllText(csv, String.Join(vbNewLine, File.ReadAllLines(csv).Take(3)) & vbNewLine)
-                analisis.EscribeBD(csv, "Simulado")
+                ' A culture with a decimal comma reads and writes the values with a point.
+                FlowProgramTests.EnEspanol(Sub() analisis.EscribeBD(csv, "Simulado"))
                 bd.AbrirBDA()
                 filas = bd.dtsetConsultaBD("SELECT Contaminante, Valor, Tipo, Fecha FROM Calidad ORDER BY Contaminante", "Calidad").Tables(0).Rows
                 bd.CerrarBDA()

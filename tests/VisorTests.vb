@@ -202,6 +202,15 @@ Public Class VisorTests
         Assert.That(s.BorderDashStyle, [Is].EqualTo(ChartDashStyle.Dash))
         Assert.That(s.YAxisType, [Is].EqualTo(AxisType.Secondary))
         Assert.That(Grafico(f).ChartAreas(0).AxisY2.Maximum, [Is].GreaterThanOrEqualTo(70))
+        ' Bars loaded with a project may be edited while they stay bars.
+        Grafico(f).Series(0).ChartType = SeriesChartType.Bar
+        Grafico(f).Series(1).ChartType = SeriesChartType.Bar
+        ed.CB_Series.SelectedIndex = 1
+        Using dlg As New DialogHelper()
+            ed.BT_Guardar.PerformClick()
+            Assert.That(dlg.Shown, [Is].Empty)
+        End Using
+        Assert.That(Grafico(f).Series(1).ChartType, [Is].EqualTo(SeriesChartType.Bar))
     End Sub
 
     <Test>
@@ -227,6 +236,17 @@ Public Class VisorTests
         dt = DirectCast(Application.OpenForms.OfType(Of TablaResumen).Single().DG_Tabla.DataSource, DataTable)
         Assert.That(dt.Columns(0).ColumnName, [Is].EqualTo("Fecha"))
         Assert.That(dt.Rows.Count, [Is].EqualTo(3))
+        ' A last year with a single month is summed too.
+        File.WriteAllLines(Temp("enero.info"), File.ReadAllLines(Dato("mensual.info")).Select(Function(l) If(l.StartsWith("LEYENDA"), String.Join(";", l.Split(";"c).Take(17)), If(l.StartsWith("SERIE"), String.Join(";", l.Split(";"c).Take(23)), l))))
+        Using dlg As New DialogHelper() With {.OnDialog = DialogHelper.Archivo(Temp("enero.info"))}
+            f.NuevoToolStripMenuItem.PerformClick()
+        End Using
+        Anyade(f, "Embalse", "Embalse Alto", "Volumen")
+        f.TB_Menus.SelectedTab = f.TP_Analisis
+        an.CB_Fexas.SelectedIndex = 1
+        an.CB_Agrupac.SelectedIndex = 0
+        an.BT_Mostrar.PerformClick()
+        Assert.That(Grafico(f).Series(0).Points.Select(Function(p) p.YValues(0)), [Is].EqualTo({177.3, 600, 70}).Within(0.001))
     End Sub
 
     <Test>
@@ -263,6 +283,16 @@ Public Class VisorTests
         Assert.That(Grafico(f).Series(0).Points(0).BorderWidth, [Is].EqualTo(0))
         op.CB_Valores999.Checked = False
         Assert.That(Grafico(f).Series(0).Points(0).BorderWidth, [Is].EqualTo(2))
+        op.TB_Valor.Text = "mucho"
+        op.CB_Valores999.Checked = True
+        op.CB_Valores999.Checked = False
+        ' Points take their marker back, also the first of a Point series.
+        Grafico(f).Series(0).ChartType = SeriesChartType.Point
+        op.TB_Valor.Text = "50"
+        op.CB_Valores999.Checked = True
+        Assert.That(Grafico(f).Series(0).Points(0).MarkerColor, [Is].EqualTo(Color.Transparent))
+        op.CB_Valores999.Checked = False
+        Assert.That(Grafico(f).Series(0).Points.Select(Function(p) p.MarkerColor), Has.None.EqualTo(Color.Transparent))
     End Sub
 
     <Test>
@@ -393,8 +423,15 @@ Public Class VisorTests
         Assert.That(Grafico(f).Series(0).Points(0).YValues(0), [Is].EqualTo(77.5))
         f.Charter_Grafico1.Chart1_DoubleClick(Nothing, EventArgs.Empty)
         Dim copia = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Text = "Second_eGraf 1")
-        Dim otro = copia.Controls.OfType(Of Charter_Grafico).Single().Chart1
-        Assert.That(otro.Series(0).Points(0).YValues(0), [Is].EqualTo(77.5))
+        Dim otro = copia.Controls.OfType(Of Charter_Grafico).Single()
+        Assert.That(otro.Chart1.Series(0).Points(0).YValues(0), [Is].EqualTo(77.5))
+        ' Deleting in the copy leaves the chart's own series as they were.
+        Anyade(f, "Embalse", "Embalse Bajo", "Volumen")
+        f.Charter_Grafico1.Chart1_DoubleClick(Nothing, EventArgs.Empty)
+        otro = Application.OpenForms.Cast(Of Form).Single(Function(x) x.Text = "Second_eGraf 2").Controls.OfType(Of Charter_Grafico).Single()
+        otro.BorrarSerie(0)
+        f.Charter_Grafico1.BT_Refresh.PerformClick()
+        Assert.That(Grafico(f).Series.Select(Function(s) s.Points(0).YValues(0)), [Is].EqualTo({77.5, 38.7}))
     End Sub
 
     <Test>

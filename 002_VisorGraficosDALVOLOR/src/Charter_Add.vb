@@ -181,6 +181,7 @@ Public Class Charter_Add
             CB_SR_Meses.Enabled = False
             'Cargar valores de los meses
             Dim Meses As String() = LectorDatos.DameVetorMeses
+            CB_SR_Meses.Items.Clear()
             For i = 0 To Meses.Length - 1
                 CB_SR_Meses.Items.Add(Meses(i))
             Next
@@ -404,6 +405,7 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
                         CB_S6.SelectedIndex = 0
                     End If
                 Catch ex As Exception
+                    MsgBox("No hay resultados para este tipo de elemento.")
                     Exit Sub
                 End Try
             End If

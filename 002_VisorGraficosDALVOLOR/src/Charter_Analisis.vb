@@ -226,7 +226,7 @@ Public Class Charter_Analisis
                 If trozos(3) = "" Then
                     trozos(3) = "-999"
                 End If
-                dra("Valor") = trozos(3)
+                dra("Valor") = Double.Parse(trozos(3), Globalization.CultureInfo.InvariantCulture)
             Catch ex As Exception
                 MsgBox("Ha habido algún error en el 'valor' del archivo " & fileCal)
                 Exit Function
@@ -234,13 +234,13 @@ Public Class Charter_Analisis
             dra("Tipo") = eti
             dsCalidad2.Tables("Calidad").Rows.Add(dra)
         Next
-        'Escribimos el nuevo archivo separado por comas
+        'Escribimos el nuevo archivo separado por comas, con el punto como separador decimal
         Using csvStreamWriter As New System.IO.StreamWriter(rutaGD_gescal & "\calidad_GD.csv", False, System.Text.Encoding.Default)
             csvStreamWriter.WriteLine("Contaminante,Fecha,Elemento,Valor,Tipo")
             For Each fila As DataRow In dsCalidad2.Tables("Calidad").Rows
                 Dim linea As String = ""
                 For iii = 0 To dsCalidad2.Tables("Calidad").Columns.Count - 1
-                    linea = linea & fila(iii) & ","
+                    linea = linea & Convert.ToString(fila(iii), Globalization.CultureInfo.InvariantCulture) & ","
                 Next
                 linea = linea.TrimEnd(",")
                 csvStreamWriter.WriteLine(linea)

@@ -161,6 +161,8 @@ Public Class Charter_Edicion
 
             'Si hay elementos para comparar, comparar el tipo de elemento a representar. Si es resto, barras, barras apiladas, hay que hacer que no haya ese tipo de elementos de distinto tipo
             If CB_Series.Items.Count > 1 Then
+                ' The flag follows the chart, as in AnyadirSerie: another series drawn as bars.
+                barras = GrafPrincipal.Chart1.Series(If(CB_Series.SelectedIndex = 0, 1, 0)).ChartType = SeriesChartType.Bar
                 If barras = False Then
                     If CB_TipoCurva.SelectedIndex = 3 Then
                         MsgBox(My.Resources.NoBarrasResto, MsgBoxStyle.OkOnly, My.Resources.Atencion)

@@ -415,8 +415,8 @@ Public Class Charter_Grafico
 
     ''' <summary>
     ''' Assigning a chart here makes it a copy of this one: it is cleared, given the same layout
-    ''' type, and loaded from a serialized snapshot of Chart1. Both charts then share the same
-    ''' Serie_Resultado array until either one ReDims it.
+    ''' type, and loaded from a serialized snapshot of Chart1, with its own copy of the
+    ''' Serie_Resultado array.
     ''' </summary>
     Public WriteOnly Property CopiarSeries() As Charter_Grafico
         Set(ByVal copia As Charter_Grafico)
@@ -433,7 +433,7 @@ Public Class Charter_Grafico
             'Libero recursos
             forser.Close()
             'copio los valores viejos que determinan la serie resultado que voy a graficar
-            copia.Serie_Resultado = Serie_Resultado
+            copia.Serie_Resultado = Serie_Resultado?.Clone()
             'Activo las series que estan en el otro
             For i As Integer = 0 To copia.Chart1.Series.Count - 1
                 ' Hidden series come back visible in the copy, and the custom legend items that
@@ -442,7 +442,7 @@ Public Class Charter_Grafico
             Next
             'Limpio el posible conflicto del nombre de la serie
             copia.Chart1.Legends(0).CustomItems.Clear()
-            Chart1.ChartAreas(0).AxisX.IntervalAutoMode = -1
+            Chart1.ChartAreas(0).AxisX.IntervalAutoMode = DataVisualization.Charting.IntervalAutoMode.VariableCount
         End Set
     End Property
 
@@ -547,11 +547,12 @@ Public Class Charter_Grafico
                     ' A,A,B,B with values 1,2,3,4 give the points 3 and 7.
                     va = 0
                     fil = 0
-                    cambio = False
+                    cambio = True
                     fecha = cuent(aTipoG, va)
                     ' va is the first row of the current run. The inner loop leaves va on the
-                    ' first row of the next run and fil on that run's slot.
-                    Do While va < Datos1.Length - 1
+                    ' first row of the next run and fil on that run's slot, with cambio set, or
+                    ' ends at the last row with cambio cleared.
+                    Do While cambio
                         cambio = False
                         ReDim Preserve ejeY(fil), DatosFechasD(fil), fechaYSinFiltr(fil)
                         ejeY(fil) = Datos1(va)

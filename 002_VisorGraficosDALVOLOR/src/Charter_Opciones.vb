@@ -202,9 +202,9 @@ Public Class Charter_Opciones
     Private Sub CB_Valores999_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Valores999.CheckedChanged
         If CB_Valores999.Checked Then
             'Comprobamos si el campo esta vacio
-            If TB_Valor.Text = "" Then
+            If TB_Valor.Text = "" OrElse Not IsNumeric(TB_Valor.Text) Then
                 ' Sentinel meaning "no filter applied". The unchecked branch tests for it so that
-                ' unchecking after an empty entry changes nothing.
+                ' unchecking after an empty or non-numeric entry changes nothing.
                 FiltroValor = 1234567894
                 Return
             End If
@@ -212,10 +212,8 @@ Public Class Charter_Opciones
             FiltroValor = CDbl(TB_Valor.Text)
             'Recorremos las series y buscamos el punto. Podemos eliminar el Marker (punto de dato serie)
             For Each serie As Series In GrafPrincipal.Chart1.Series
-                ' The loop stops one short of the last point because the non-Point branch also
-                ' styles point x + 1. The last point is therefore never tested, and a series with
-                ' fewer than two points is skipped.
-                For x = 0 To serie.Points.Count - 2
+                ' The non-Point branch also styles point x + 1, when there is one.
+                For x = 0 To serie.Points.Count - 1
                     ' This is an exact Double comparison on the first Y value only. For example,
                     ' -999 matches -999.0 but not -999.0001.
                     If serie.Points(x).YValues(0) = FiltroValor Then
@@ -227,8 +225,10 @@ Public Class Charter_Opciones
                             ' too.
                             serie.Points(x).MarkerStyle = MarkerStyle.None
                             serie.Points(x).BorderWidth = 0
-                            serie.Points(x + 1).MarkerStyle = MarkerStyle.None
-                            serie.Points(x + 1).BorderWidth = 0
+                            If x + 1 < serie.Points.Count Then
+                                serie.Points(x + 1).MarkerStyle = MarkerStyle.None
+                                serie.Points(x + 1).BorderWidth = 0
+                            End If
                         End If
                     End If
                 Next
@@ -239,17 +239,19 @@ Public Class Charter_Opciones
             If FiltroValor = 1234567894 Then Return
             'Recorremos las series y buscamos el punto. Podemos eliminar el Marker (punto de dato serie)
             For Each serie As Series In GrafPrincipal.Chart1.Series
-                For x = 0 To serie.Points.Count - 2
+                For x = 0 To serie.Points.Count - 1
                     If serie.Points(x).YValues(0) = FiltroValor Then
                         If serie.ChartType = SeriesChartType.Point Then
-                            serie.Points(x).MarkerColor = serie.Points(x - 1).MarkerColor
+                            serie.Points(x).MarkerColor = serie.MarkerColor
                         Else
                             ' Restored points take the series-level marker and border, so any
                             ' earlier per-point style on them is replaced.
                             serie.Points(x).MarkerStyle = serie.MarkerStyle
                             serie.Points(x).BorderWidth = serie.BorderWidth
-                            serie.Points(x + 1).MarkerStyle = serie.MarkerStyle
-                            serie.Points(x + 1).BorderWidth = serie.BorderWidth
+                            If x + 1 < serie.Points.Count Then
+                                serie.Points(x + 1).MarkerStyle = serie.MarkerStyle
+                                serie.Points(x + 1).BorderWidth = serie.BorderWidth
+                            End If
                         End If
                     End If
                 Next

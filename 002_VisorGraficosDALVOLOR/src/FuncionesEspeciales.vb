@@ -1,7 +1,7 @@
 Class FuncionesEspeciales
     ''' <summary>
     ''' Pastes tab-separated clipboard rows into the grid, starting at its first row and second
-    ''' column. Any exception ends the paste silently and keeps the cells already written.
+    ''' column. Any exception ends the paste with a message and keeps the cells already written.
     ''' </summary>
     Public Function PegarTablaDePortapapeles(ByRef xTabla As DataGridView, ByRef dtOrig As DataTable)
         Try
@@ -10,13 +10,13 @@ Class FuncionesEspeciales
                 Dim lC As Integer = 1
                 If My.Computer.Clipboard.ContainsText() Then
                     Dim v As String = My.Computer.Clipboard.GetText()
-                    Dim lineas() As String = Split(v, vbLf)
+                    Dim lineas() As String = Split(Replace(v, vbCrLf, vbLf), vbLf)
 
-                    ' Adds one row fewer than the surplus of lines. Text ending in a line feed
-                    ' splits into an empty last element, which the loop below skips.
+                    ' Text ending in a line feed splits into an empty last element, which the loop
+                    ' below skips, so one row fewer than the surplus of lines is added then.
                     If lineas.Count > dtOrig.Rows.Count Then
                         Dim nDif As Integer = lineas.Count - dtOrig.Rows.Count
-                        For i As Integer = 0 To nDif - 2
+                        For i As Integer = 0 To nDif - If(lineas.Last = "", 2, 1)
                             dtOrig.Rows.Add()
                         Next
                     End If
@@ -39,6 +39,7 @@ Class FuncionesEspeciales
 
             End With
         Catch ex As Exception
+            MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Atencion)
         End Try
 
     End Function
