@@ -105,7 +105,7 @@ Public Class FlowProgramTests
     Public Sub OptionsLoadAndAreSavedOnClosing()
         Using f As New Tools()
             f.Show()
-            Assert.That(f.TB_NoDAtos.Text, [Is].EqualTo("-999"))
+            Assert.That(f.TB_NoDatos.Text, [Is].EqualTo("-999"))
             Assert.That(f.CB_Simges.Checked, [Is].True)
             f.TB_CUQ.Text = "2,5"
             f.CB_Etap.SelectedIndex = 1

@@ -28,7 +28,7 @@ Public Class Form_CurvHpu
         End If
     End Sub
 
-    Private Sub Form2_Load(sender As Object, e As EventArgs) Handles MyBase.Load
+    Private Sub Form_CurvHpu_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Dim i As Integer = 0
         Me.Chart1.Series.Clear()
         Form1.Dt_CurvaHPU.AcceptChanges()
@@ -129,7 +129,7 @@ Public Class Form_CurvHpu
     ''' Raised when a typed cell value cannot be stored in its column, such as text in a numeric
     ''' one.
     ''' </summary>
-    Private Sub DataGridView_CurvasTemp_Edit(sender As Object, e As EventArgs) Handles DataGridView_CurvasTemp.DataError
+    Private Sub DataGridView_CurvasTemp_DataError(sender As Object, e As EventArgs) Handles DataGridView_CurvasTemp.DataError
         MsgBox(My.Resources.ContenidoNumero, MsgBoxStyle.OkOnly, My.Resources.Atencion)
     End Sub
 
@@ -140,14 +140,14 @@ Public Class Form_CurvHpu
     Public Function CompruebaTabla(ByRef DT_Datos As DataTable, ByVal S_Campos() As String) As Boolean
         Dim i, j, j1 As Integer
         Dim verifica As Boolean = True
-        Dim Columna As Type
+        Dim Tipo As Type
         Dim valor As Double
         Dim fila As DataRow
 
         For Each fila In DT_Datos.Rows
             For i = 0 To S_Campos.Length - 1
-                Columna = DT_Datos.Columns(S_Campos(i)).DataType
-                If Columna.Name = "String" Then
+                Tipo = DT_Datos.Columns(S_Campos(i)).DataType
+                If Tipo.Name = "String" Then
                     If fila(S_Campos(i)).ToString.Length = 0 Then
                         verifica = False
                         GoTo salida
@@ -224,7 +224,7 @@ salida:
 
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked_1(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Private Sub LinkLabel1_LinkClicked(sender As Object, e As LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
 
         Me.DataGridView_CurvasTemp.Refresh()
         Call GuardarDatosHpuTemp()

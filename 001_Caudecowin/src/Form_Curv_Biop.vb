@@ -27,7 +27,7 @@ Public Class Form_Curv_Biop
             Exit Sub
         End If
     End Sub
-    Private Sub Form3_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
+    Private Sub Form_Curv_Biop_Load(sender As System.Object, e As System.EventArgs) Handles Me.Load
         Dim J As Integer
         J = 0
         'Se borran las series del grafico
@@ -51,7 +51,7 @@ Public Class Form_Curv_Biop
         Call GuardarDatosTemp()
     End Sub
 
-    Private Sub ComboBox_Biop_SelectedIndexChanged_1(sender As System.Object, e As System.EventArgs) Handles ComboBox_Biop.SelectedIndexChanged
+    Private Sub ComboBox_Biop_SelectedIndexChanged(sender As System.Object, e As System.EventArgs) Handles ComboBox_Biop.SelectedIndexChanged
         'se cambia el indice y se pasan los datos al datagridview
         ' A key or the wheel picks another bioperiod with no Click, so the one shown until now is
         ' saved here too.
@@ -132,9 +132,9 @@ Public Class Form_Curv_Biop
         End With
 
 
-        ' CreaGrafico2 opens and closes its own connection.
+        ' CreaGrafico opens and closes its own connection.
         Form1.mcBDA.CerrarBDA()
-        Call CreaGrafico2()
+        Call CreaGrafico()
 
     End Sub
     '
@@ -198,7 +198,7 @@ Public Class Form_Curv_Biop
     ''' <summary>
     ''' This handler is raised when typed text can't be converted to the column type.
     ''' </summary>
-    Private Sub DataGridView_CurvasTemp_Edit(sender As Object, e As EventArgs) Handles DataGridView_CurvasTemp.DataError
+    Private Sub DataGridView_CurvasTemp_DataError(sender As Object, e As EventArgs) Handles DataGridView_CurvasTemp.DataError
         MsgBox(My.Resources.ContenidoNumero, MsgBoxStyle.OkOnly, My.Resources.Atencion)
     End Sub
 
@@ -240,7 +240,7 @@ Public Class Form_Curv_Biop
     ''' The chart reads saved table rows, not the grid, so it shows only data written by
     ''' GuardarDatosTemp.
     ''' </summary>
-    Private Sub CreaGrafico2()
+    Private Sub CreaGrafico()
         'Esta funcion dibuja de nuevo el grafico llamando a Dt_CurvaBiop para
         ' que se refresque con los nuevos datos
 
@@ -301,10 +301,10 @@ Public Class Form_Curv_Biop
         Chart1.ChartAreas("ChartArea1").AxisY.TextOrientation = DataVisualization.Charting.TextOrientation.Rotated270
     End Sub
 
-    Private Sub LinkLabel1_LinkClicked_1(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
+    Private Sub LinkLabel1_LinkClicked(sender As System.Object, e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles LinkLabel1.LinkClicked
         DataGridView_CurvasTemp.Refresh()
         ' Saves first so the chart, which reads the table, shows the current edits.
         GuardarDatosTemp()
-        CreaGrafico2()
+        CreaGrafico()
     End Sub
 End Class

@@ -27,7 +27,7 @@ Partial Class Tools
         Me.Label21 = New System.Windows.Forms.Label
         Me.TB_NMax = New System.Windows.Forms.TextBox
         Me.Label11 = New System.Windows.Forms.Label
-        Me.TB_NoDAtos = New System.Windows.Forms.TextBox
+        Me.TB_NoDatos = New System.Windows.Forms.TextBox
         Me.CB_Estadísticos = New System.Windows.Forms.CheckBox
         Me.GroupBox3 = New System.Windows.Forms.GroupBox
         Me.CB_Etap = New System.Windows.Forms.ComboBox
@@ -79,7 +79,7 @@ Partial Class Tools
         Me.GroupBox1.Controls.Add(Me.Label21)
         Me.GroupBox1.Controls.Add(Me.TB_NMax)
         Me.GroupBox1.Controls.Add(Me.Label11)
-        Me.GroupBox1.Controls.Add(Me.TB_NoDAtos)
+        Me.GroupBox1.Controls.Add(Me.TB_NoDatos)
         Me.GroupBox1.Controls.Add(Me.CB_Estadísticos)
         Me.GroupBox1.Controls.Add(Me.GroupBox3)
         Me.GroupBox1.Controls.Add(Me.Label16)
@@ -129,14 +129,14 @@ Partial Class Tools
         Me.Label11.TabIndex = 17
         Me.Label11.Text = "Valor si No hay datos:"
         '
-        'TB_NoDAtos
+        'TB_NoDatos
         '
-        Me.TB_NoDAtos.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.TB_NoDAtos.Location = New System.Drawing.Point(186, 41)
-        Me.TB_NoDAtos.Name = "TB_NoDAtos"
-        Me.TB_NoDAtos.Size = New System.Drawing.Size(121, 20)
-        Me.TB_NoDAtos.TabIndex = 16
-        Me.TB_NoDAtos.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
+        Me.TB_NoDatos.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.TB_NoDatos.Location = New System.Drawing.Point(186, 41)
+        Me.TB_NoDatos.Name = "TB_NoDatos"
+        Me.TB_NoDatos.Size = New System.Drawing.Size(121, 20)
+        Me.TB_NoDatos.TabIndex = 16
+        Me.TB_NoDatos.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'CB_Estadísticos
         '
@@ -645,5 +645,5 @@ Partial Class Tools
     Friend WithEvents Label21 As System.Windows.Forms.Label
     Friend WithEvents TB_NMax As System.Windows.Forms.TextBox
     Friend WithEvents Label11 As System.Windows.Forms.Label
-    Friend WithEvents TB_NoDAtos As System.Windows.Forms.TextBox
+    Friend WithEvents TB_NoDatos As System.Windows.Forms.TextBox
 End Class

@@ -5,7 +5,7 @@ Public Class Tools
     Private Dt_Percentiles As DataTable
 
     Private errorDG As Boolean = False
-    Private vect_aux(11) As String
+    Private vect_archivos(11) As String
 
     Private Sub Tools_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
 
@@ -19,7 +19,7 @@ Public Class Tools
         TB_QUL.Text = Dt_Tools.Rows(1).Item("Info_Num").ToString
         Dt_Tools = Form1.mcBDA.dtConsultaBD("SELECT ECO_Tools.* FROM(ECO_Tools) WHERE(((ECO_Tools.Cod_Tool) = " & 1 & ")) " &
                                             "ORDER BY ECO_Tools.Cod_Info;", False)
-        TB_NoDAtos.Text = Dt_Tools.Rows(0).Item("Info_Num").ToString
+        TB_NoDatos.Text = Dt_Tools.Rows(0).Item("Info_Num").ToString
         Dt_Tools = Form1.mcBDA.dtConsultaBD("SELECT ECO_Tools.* FROM(ECO_Tools) WHERE(((ECO_Tools.Cod_Tool) = " & 2 & ")) " &
                                             "ORDER BY ECO_Tools.Cod_Info;", False)
         TB_NMax.Text = Dt_Tools.Rows(0).Item("Info_Num").ToString
@@ -58,7 +58,7 @@ Public Class Tools
         TB_Datos.Text = Dt_Tools.Rows(2).Item("Info_Text").ToString
         TB_Caudales.Text = Dt_Tools.Rows(3).Item("Info_Text").ToString
         ' Row 4 is skipped because it holds the fixed ErroresCau.txt name written from
-        ' vect_aux(3).
+        ' vect_archivos(3).
         TB_STH.Text = Dt_Tools.Rows(5).Item("Info_Text").ToString
         TB_CDH.Text = Dt_Tools.Rows(6).Item("Info_Text").ToString
         TB_SME.Text = Dt_Tools.Rows(7).Item("Info_Text").ToString
@@ -168,7 +168,7 @@ Public Class Tools
             Return False
         End Try
         Try
-            Dim fPrueba As Double = TB_NoDAtos.Text / 5
+            Dim fPrueba As Double = TB_NoDatos.Text / 5
         Catch ex As Exception
             MsgBox("El valor 'Si no hay datos' tiene que ser un número.", , My.Resources.Atencion)
             Return False
@@ -183,22 +183,22 @@ Public Class Tools
     End Function
 
     Public Function ComprobacionesArchivos()
-        vect_aux(0) = TB_Coeficientes.Text
-        vect_aux(1) = TB_Datos.Text
-        vect_aux(2) = TB_Caudales.Text
+        vect_archivos(0) = TB_Coeficientes.Text
+        vect_archivos(1) = TB_Datos.Text
+        vect_archivos(2) = TB_Caudales.Text
         ' Fixed name, so this entry always passes the checks and is saved to Cod_Info 4.
-        vect_aux(3) = "ErroresCau.txt"
-        vect_aux(4) = TB_STH.Text
-        vect_aux(5) = TB_CDH.Text
-        vect_aux(6) = TB_SME.Text
-        vect_aux(7) = TB_CDHME.Text
-        vect_aux(8) = TB_SM.Text
-        vect_aux(9) = TB_CDHM.Text
-        vect_aux(10) = TB_SE.Text
-        vect_aux(11) = TB_CDE.Text
+        vect_archivos(3) = "ErroresCau.txt"
+        vect_archivos(4) = TB_STH.Text
+        vect_archivos(5) = TB_CDH.Text
+        vect_archivos(6) = TB_SME.Text
+        vect_archivos(7) = TB_CDHME.Text
+        vect_archivos(8) = TB_SM.Text
+        vect_archivos(9) = TB_CDHM.Text
+        vect_archivos(10) = TB_SE.Text
+        vect_archivos(11) = TB_CDE.Text
         For iVector = 0 To 11
             ' Only the flow file (index 2) may be blank, and only in Simges mode.
-            If vect_aux(iVector) = "" Then
+            If vect_archivos(iVector) = "" Then
                 If iVector = 2 Then
                     If Not CB_Simges.Checked Then
                         MsgBox("No puede haber ningún archivo en blanco.", , My.Resources.Atencion)
@@ -212,16 +212,16 @@ Public Class Tools
                 If iVector = 2 Then
                     If Not CB_Simges.Checked Then
                         ' Comprueba que archivos de series y coeficientes existen en el directorio del escenario.
-                        If Not File.Exists(Form1.msDirEsc & "\" & vect_aux(iVector)) Then
-                            MsgBox("El archivo " & vect_aux(iVector) & " no se encuentra en el directorio del escenario.", , My.Resources.Atencion)
+                        If Not File.Exists(Form1.msDirEsc & "\" & vect_archivos(iVector)) Then
+                            MsgBox("El archivo " & vect_archivos(iVector) & " no se encuentra en el directorio del escenario.", , My.Resources.Atencion)
                             Return False
                         End If
                     End If
                 Else
                     ' El archivo que no sea series y coeficientes tiene que estar en el directorio por definición del escenario.
-                    If Not Path.GetDirectoryName(vect_aux(iVector)) = "" Then
-                        If Not Path.GetDirectoryName(vect_aux(iVector)) = Form1.msDirEsc Then
-                            MsgBox("El archivo " & vect_aux(iVector) & " tiene que estar en el directorio del escenario.", , My.Resources.Atencion)
+                    If Not Path.GetDirectoryName(vect_archivos(iVector)) = "" Then
+                        If Not Path.GetDirectoryName(vect_archivos(iVector)) = Form1.msDirEsc Then
+                            MsgBox("El archivo " & vect_archivos(iVector) & " tiene que estar en el directorio del escenario.", , My.Resources.Atencion)
                             Return False
                         End If
                     End If
@@ -237,7 +237,7 @@ Public Class Tools
         " WHERE (((ECO_Tools.Cod_Tool)=0) AND ((ECO_Tools.Cod_Info)=1));")
         Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_QUL.Text)) &
         " WHERE (((ECO_Tools.Cod_Tool)=0) AND ((ECO_Tools.Cod_Info)=2));")
-        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_NoDAtos.Text)) &
+        Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_NoDatos.Text)) &
         " WHERE (((ECO_Tools.Cod_Tool)=1) AND ((ECO_Tools.Cod_Info)=1));")
         Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Num = " & Str(CDbl(TB_NMax.Text)) &
         " WHERE (((ECO_Tools.Cod_Tool)=2) AND ((ECO_Tools.Cod_Info)=1));")
@@ -273,14 +273,14 @@ Public Class Tools
             Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Text= '" & "NoSimges" &
             "' WHERE (((ECO_Tools.Cod_Tool)=5) AND ((ECO_Tools.Cod_Info)=0));")
         End If
-        ' This relies on ComprobacionesArchivos having filled vect_aux during the same close, so
+        ' This relies on ComprobacionesArchivos having filled vect_archivos during the same close, so
         ' that check must keep running first.
         For iVector = 0 To 11
             ' Only the file name is stored, with single quotes doubled for the SQL literal.
             ' Cod_Info is the index plus 1 because Cod_Info 0 holds the Simges flag, e.g.
-            ' vect_aux(2), the flow file, goes to Cod_Info 3, which Tools_Load reads back as
+            ' vect_archivos(2), the flow file, goes to Cod_Info 3, which Tools_Load reads back as
             ' Rows(3).
-            Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Text = '" & Replace(Path.GetFileName(vect_aux(iVector)), "'", "''") &
+            Form1.mcBDA.InserSQL("UPDATE ECO_Tools SET ECO_Tools.Info_Text = '" & Replace(Path.GetFileName(vect_archivos(iVector)), "'", "''") &
                "' WHERE (((ECO_Tools.Cod_Tool)=5) AND ((ECO_Tools.Cod_Info)=" & iVector + 1 & "));")
         Next
         Form1.mcBDA.CerrarBDA()
