@@ -84,16 +84,11 @@ Public Class Form_CurvHpu
     End Sub
 
     Private Sub GuardarDatosHpuTemp()
-        Dim DT_Temp As DataTable
-        Dim resultado As Boolean = True
-        Dim veces As String = 0
         Dim SQL_cmd As String = ""
-        Dim Ind As Integer
-        Ind = IndMostrado
-        If Ind = -1 Then Exit Sub
+        If IndMostrado = -1 Then Exit Sub
 
         Dim Id_Hpu As Integer
-        Id_Hpu = Form1.Dt_CurvaHPU.Rows(Ind)("Cod_Hpu")
+        Id_Hpu = Form1.Dt_CurvaHPU.Rows(IndMostrado)("Cod_Hpu")
 
         ' AcceptChanges drops deleted rows from Rows, so neither the check nor the inserts read a
         ' deleted row.
@@ -104,22 +99,19 @@ Public Class Form_CurvHpu
         verifica = CompruebaTabla(Form1.Dt_CurvaHPUTemp, S_Campos)
         If verifica = False Then Exit Sub 'comprueba los datos de la tabla
 
-        Form1.Dt_CurvaHPUTemp.AcceptChanges()
-        DT_Temp = Form1.Dt_CurvaHPUTemp
         Form1.mcBDA.AbrirBDA()
         ' The whole curve for this unit and scenario is replaced: all stored points are deleted,
         ' then every grid row is inserted again.
         SQL_cmd = "DELETE ECO_Hpu_Temp.* " & _
                   "FROM (ECO_Hpu_Temp) " & _
                   "WHERE (((ECO_Hpu_Temp.Cod_Hpu) = " & Id_Hpu & ") AND (ECO_Hpu_Temp.CodEscenario)=" & Form1.miEscenario & ");"
-        resultado = Form1.mcBDA.InserSQL2(SQL_cmd)
+        Form1.mcBDA.InserSQL2(SQL_cmd)
         Form1.mcBDA.CerrarBDA()
         Form1.mcBDA.AbrirBDA()
-        For Each row As DataRow In DT_Temp.Rows
+        For Each row As DataRow In Form1.Dt_CurvaHPUTemp.Rows
             SQL_cmd = "INSERT INTO ECO_Hpu_Temp(CodEscenario, Cod_Hpu, Caudal, Valor_Hpu) VALUES ("
             SQL_cmd = SQL_cmd & Form1.miEscenario & ", " & Id_Hpu & ", " & Str(row("Caudal")) & " ," & Str(row("Valor_Hpu")) & ")"
-            resultado = Form1.mcBDA.InserSQL2(SQL_cmd)
-            veces = veces + 1
+            Form1.mcBDA.InserSQL2(SQL_cmd)
         Next
         Me.DataGridView_CurvasTemp.Refresh()
         Form1.mcBDA.CerrarBDA()

@@ -1,5 +1,4 @@
 Public Class Form_Curv_Biop
-    Friend Cls_FE2 As FuncionesEspeciales
     Dim verifica As Boolean
     ' The combo index of the bioperiod in the grid, which GuardarDatosTemp saves.
     Dim IndMostrado As Integer = -1
@@ -18,8 +17,7 @@ Public Class Form_Curv_Biop
     ''' any Valor_Biop cell is blank or not numeric, so the user has to correct it first.
     ''' </summary>
     Private Sub Form_Curv_Biop_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        Dim Iind As Integer = ComboBox_Biop.SelectedIndex
-        If Iind = -1 Then Exit Sub
+        If ComboBox_Biop.SelectedIndex = -1 Then Exit Sub
         'Se llama a la funcion para guardar los datos del datagrid en la tabla temporal
         Call GuardarDatosTemp()
         If verifica = False Then
@@ -140,8 +138,6 @@ Public Class Form_Curv_Biop
     '
     Private Sub GuardarDatosTemp()
         Dim CodBiop As Integer
-        Dim Resultado As Boolean = True
-        Dim Ind As String = 0
         Dim Sql As String = ""
         Dim DatoDG As Double
         Dim index As Integer
@@ -164,7 +160,7 @@ Public Class Form_Curv_Biop
         'Se eliminan todos los datos de la tabla
         Sql = "DELETE ECO_Biop_Temp.* FROM (ECO_Biop_Temp) WHERE (((ECO_Biop_Temp.Cod_Biop) = " & CodBiop & ") AND (ECO_Biop_Temp.CodEscenario)=" & Form1.miEscenario & ");"
 
-        Resultado = Form1.mcBDA.InserSQL2(Sql)
+        Form1.mcBDA.InserSQL2(Sql)
         'Validar que los datos sean 0 o 1
         For Each Row In Form1.Dt_CurvaBiop.Rows  'Se recorren todas las filas
             'Se verifica que la celda marcada tenga el valor de 0 o 1
@@ -188,8 +184,7 @@ Public Class Form_Curv_Biop
             Sql = Sql & Rowi("Cod_Biop") & ", "
             Sql = Sql & Rowi("Mes") & " ,"
             Sql = Sql & Rowi("Valor_Biop") & ")"
-            Resultado = Form1.mcBDA.InserSQL2(Sql)
-            Ind = Ind + 1
+            Form1.mcBDA.InserSQL2(Sql)
         Next
         Form1.mcBDA.CerrarBDA()
 

@@ -1,7 +1,7 @@
 Class FuncionesEspeciales
 
 
-    Public Function PegarTablaDePortapapeles(ByRef xTabla As DataGridView, ByRef dtOrig As DataTable)
+    Public Sub PegarTablaDePortapapeles(ByRef xTabla As DataGridView, ByRef dtOrig As DataTable)
         ' Any error ends the paste with a message, and cells already written keep their new values.
         Try
             With xTabla
@@ -52,7 +52,6 @@ Class FuncionesEspeciales
                                     Exit For
                                 End If
                             Next
-                            MiFila = Nothing
                             'Pasamos a la siguiente fila.
                             fila = fila + 1
                             If fila > .Rows.Count Then Exit For
@@ -66,7 +65,7 @@ Class FuncionesEspeciales
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Atencion)
         End Try
-    End Function
+    End Sub
 
 
 End Class

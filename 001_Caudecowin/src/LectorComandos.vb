@@ -1,5 +1,5 @@
 Friend Class LectorComandos
-    Private mXMLDoc
+    Private mXMLDoc As System.Xml.XmlDocument
 
     Public Sub New()
         ' Crear un DOM
@@ -12,7 +12,7 @@ Friend Class LectorComandos
         Lee = False
         Try
             'Load the XML into the DOM
-            mXMLDoc.loadXML(lsComando)
+            mXMLDoc.LoadXml(lsComando)
             Lee = True
         Catch LErr As Exception
 
@@ -25,7 +25,7 @@ Friend Class LectorComandos
 
         Try
             'DOM arrays are zero based(first node in document is 0 and so on)
-            miXmlNodeList = mXMLDoc.getElementsByTagName(lsNode)
+            miXmlNodeList = mXMLDoc.GetElementsByTagName(lsNode)
 
             ' Only the first matching tag counts, and InnerXml keeps child markup. With no match
             ' this throws, so vbNullString is returned.

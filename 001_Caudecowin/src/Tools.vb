@@ -154,27 +154,26 @@ Public Class Tools
 
     Public Function ComprobacionesGeneral() As Boolean
         Try
-            ' The division exists only to force conversion of the text to Double; empty or
-            ' non-numeric text throws, and the result is discarded.
-            Dim fPrueba As Double = TB_CUQ.Text / 5
+            ' Empty or non-numeric text throws, and the result is discarded.
+            Dim fPrueba As Double = CDbl(TB_CUQ.Text)
         Catch ex As Exception
             MsgBox("El cambio de unidades de Caudal tiene que ser un número.", , My.Resources.Atencion)
             Return False
         End Try
         Try
-            Dim fPrueba As Double = TB_QUL.Text / 5
+            Dim fPrueba As Double = CDbl(TB_QUL.Text)
         Catch ex As Exception
             MsgBox("El cambio de unidades de Longitud tiene que ser un número.", , My.Resources.Atencion)
             Return False
         End Try
         Try
-            Dim fPrueba As Double = TB_NoDatos.Text / 5
+            Dim fPrueba As Double = CDbl(TB_NoDatos.Text)
         Catch ex As Exception
             MsgBox("El valor 'Si no hay datos' tiene que ser un número.", , My.Resources.Atencion)
             Return False
         End Try
         Try
-            Dim fPrueba As Double = TB_NMax.Text / 5
+            Dim fPrueba As Double = CDbl(TB_NMax.Text)
         Catch ex As Exception
             MsgBox("El Número máximo de elementos por curva tiene que ser un número.", , My.Resources.Atencion)
             Return False
@@ -338,8 +337,6 @@ Public Class Tools
                 End If
             End If
         End With
-        OpenFileDialog1 = Nothing
-        Exit Sub
     End Sub
 
 End Class
