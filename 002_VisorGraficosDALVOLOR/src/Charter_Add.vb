@@ -14,7 +14,7 @@ Public Class Charter_Add
     Dim DT_Codigos As DataTable
     ''' <summary>
     ''' Indexed by model row and element type. Rows 0, 1 and 3 correspond to the model cases in
-    ''' ElegirElemetosAQUATOOL, and element types must lie in 0..150.
+    ''' ElegirElementosAQUATOOL, and element types must lie in 0..150.
     ''' </summary>
     Dim ElemResultDALVOLOR(0 To 3, 0 To 150) As String
     Dim ElemTipoDALVOLOR(0 To 3, 0 To 150) As String
@@ -170,7 +170,7 @@ Public Class Charter_Add
             CB_S8.ValueMember = DT_aux.Columns.Item(1).ColumnName
             cargaDatos = False
             ' Nothing is preselected, so the cascade starts only when the user or
-            ' ElegirElemetosAQUATOOL picks an entry.
+            ' ElegirElementosAQUATOOL picks an entry.
             CB_S8.SelectedIndex = -1
             FindWidthForDropDown(CB_S8)
         End If
@@ -180,7 +180,7 @@ Public Class Charter_Add
             CB_SR_Meses.Visible = False
             CB_SR_Meses.Enabled = False
             'Cargar valores de los meses
-            Dim Meses As String() = LectorDatos.DameVetorMeses
+            Dim Meses As String() = LectorDatos.DameVectorMeses
             CB_SR_Meses.Items.Clear()
             For i = 0 To Meses.Length - 1
                 CB_SR_Meses.Items.Add(Meses(i))
@@ -191,7 +191,7 @@ Public Class Charter_Add
         End If
         '
         If FromDALVOLOR Then
-            Me.ElegirElemetosAQUATOOL()
+            Me.ElegirElementosAQUATOOL()
         End If
     End Sub
     ''' <summary>
@@ -325,7 +325,7 @@ Public Class Charter_Add
     ''' before the next, because setting a list's value runs its handler, which fills the list
     ''' below.
     ''' </summary>
-    Public Sub ElegirElemetosAQUATOOL()
+    Public Sub ElegirElementosAQUATOOL()
         'pantalla Resultados 
         ' el primer combo SIEMPRE estará relleno con la lista de tipos de elemento q aparece en la línea del grafo q ha pulsado el ususuario 
         Dim NumResultado As Boolean = False  'lo pongo a false porq creo que se ha q no hay ningún resultado disponible para esa serie
@@ -1042,30 +1042,30 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
     ''' Warns once when two rows with this first-level name share all their other name columns;
     ''' codes are not compared. No warning is shown in reserve mode.
     ''' </summary>
-    Public Sub BuscarRepetidos(ByVal nam1Colum As String)
+    Public Sub BuscarRepetidos(ByVal nombreCol1 As String)
         ''buscar todos los repetidos y mirar si los codigos son iguales.
         Dim cont As Integer = LectorDatos.DameEtiquetasDespleg.Length() - 2
-        Dim vecess(0 To cont) As String
-        Dim miBoo As Boolean = False
+        Dim valores(0 To cont) As String
+        Dim iguales As Boolean = False
         '
         For i As Integer = 0 To DT_Contenido.Rows.Count - 1
             ''cargo el array con los datos
-            If DT_Contenido.Rows(i).Item(0).ToString = nam1Colum Then
+            If DT_Contenido.Rows(i).Item(0).ToString = nombreCol1 Then
                 For j = 0 To cont
-                    vecess(j) = DT_Contenido.Rows(i).Item(j + 1).ToString
+                    valores(j) = DT_Contenido.Rows(i).Item(j + 1).ToString
                 Next
                 '' ya he cargado el vector, ahora ver si están las 3 en la misma linea
                 For f = i + 1 To DT_Contenido.Rows.Count - 1
-                    If DT_Contenido.Rows(f).Item(0).ToString = nam1Colum Then
+                    If DT_Contenido.Rows(f).Item(0).ToString = nombreCol1 Then
                         For k As Integer = 0 To cont
-                            If DT_Contenido.Rows(f).Item(k + 1).ToString = vecess(k) Then
-                                miBoo = True
+                            If DT_Contenido.Rows(f).Item(k + 1).ToString = valores(k) Then
+                                iguales = True
                             Else
-                                miBoo = False
+                                iguales = False
                                 Exit For
                             End If
                         Next
-                        If miBoo = True Then
+                        If iguales = True Then
                             If Not LectorDatos.CodFecha = eVAR_FECHA.SERIES_RESERVAS_MENSUAL Then
                                 MsgBox("Hay almenos una combinación de resultados con el mismo nombre. Se representará la primera serie con dicha combinación.", vbInformation, My.Resources.Atencion)
                                 Exit Sub

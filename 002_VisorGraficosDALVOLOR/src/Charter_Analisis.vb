@@ -19,9 +19,9 @@ Public Class Charter_Analisis
 
     Public Sub Charter_Analisis_Load()
         Me.CB_Fexas.Items.Clear()
-        Dim N_Fexas As Integer = 0
-        N_Fexas = LectorDatos.DameTitulosAcumula.Length
-        For i = 0 To N_Fexas - 1
+        Dim N_Fechas As Integer = 0
+        N_Fechas = LectorDatos.DameTitulosAcumula.Length
+        For i = 0 To N_Fechas - 1
             CB_Fexas.Items.Add(LectorDatos.DameTitulosAcumula(i))
         Next
         ' Assumes DameTitulosAcumula has at least one title; with none, setting index 0 throws.

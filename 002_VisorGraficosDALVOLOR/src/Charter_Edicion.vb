@@ -6,7 +6,7 @@ Imports System.Drawing
 
 Public Class Charter_Edicion
 
-    Dim collor As Color
+    Dim colorSerie As Color
     Dim coloreado As Boolean = False
     Dim barras As Boolean = False
     Dim GrafPrincipal As Charter_Grafico
@@ -101,9 +101,9 @@ Public Class Charter_Edicion
 
             ' Only Point (0) and Line (1) carry a style, and every other type passes 0.
             If CB_TipoCurva.SelectedIndex = 1 Or CB_TipoCurva.SelectedIndex = 0 Then 'Llama a la rutina de actualización
-                GrafPrincipal.EditarSerie(TB_Nombre.Text, tipografico, CB_Eje.SelectedIndex, collor, tipolinea, CB_Series.SelectedIndex)
+                GrafPrincipal.EditarSerie(TB_Nombre.Text, tipografico, CB_Eje.SelectedIndex, colorSerie, tipolinea, CB_Series.SelectedIndex)
             Else
-                GrafPrincipal.EditarSerie(TB_Nombre.Text, tipografico, CB_Eje.SelectedIndex, collor, 0, CB_Series.SelectedIndex)
+                GrafPrincipal.EditarSerie(TB_Nombre.Text, tipografico, CB_Eje.SelectedIndex, colorSerie, 0, CB_Series.SelectedIndex)
             End If
 
             ' Colors are restored by position, so this relies on each series keeping the index it
@@ -249,7 +249,7 @@ Public Class Charter_Edicion
         GrafPrincipal.Chart1.ApplyPaletteColors()
         Panel1.BackColor = GrafPrincipal.Chart1.Series.Item(TB_Nombre.Text).Color
         coloreado = True
-        collor = Panel1.BackColor
+        colorSerie = Panel1.BackColor
 
     End Sub
 
@@ -388,16 +388,16 @@ Public Class Charter_Edicion
     End Sub
 
     ''' <summary>
-    ''' This runs on Click despite its name. On Cancel, collor keeps its last value and the panel is
+    ''' This runs on Click despite its name. On Cancel, colorSerie keeps its last value and the panel is
     ''' repainted with it.
     ''' </summary>
     Private Sub Panel1_Paint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel1.Click
 
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
-            collor = ColorDialog1.Color
+            colorSerie = ColorDialog1.Color
             coloreado = True
         End If
-        Panel1.BackColor = collor
+        Panel1.BackColor = colorSerie
 
     End Sub
 

@@ -15,7 +15,7 @@ Public Class Charter_Grafico
     Dim secondChart As Integer = 0 'Para contar las hojas que se van abriendo
     Dim LectorDatos As ControlDatos
     Dim SplitCollapsed As Boolean = True
-    Dim SplitWith As Integer = 260
+    Dim mSplitWidth As Integer = 260
     Dim Zoomable As Boolean = True
     Dim formPrincipal As Form1
     ''' <summary>
@@ -120,9 +120,9 @@ Public Class Charter_Grafico
         End Set
     End Property
 
-    Public WriteOnly Property SplitWittth() As Integer
+    Public WriteOnly Property SplitWidth() As Integer
         Set(ByVal value As Integer)
-            SplitWith = value
+            mSplitWidth = value
         End Set
     End Property
 
@@ -185,7 +185,7 @@ Public Class Charter_Grafico
     ''' the marker style it had before selection.
     ''' </summary>
     Dim SerieSeleccionada() As String
-    Dim desseleccionad As Boolean = False
+    Dim deseleccionado As Boolean = False
     ''' <summary>
     ''' Latest hit test. MouseDown and MouseMove write it, and the legend menu handlers read it.
     ''' </summary>
@@ -250,19 +250,19 @@ Public Class Charter_Grafico
         TipoDeSerie = LectorDatos.TipoSerie 'Detecta si es mensual, anual...
 
         Select Case TipoDeSerie
-            Case Visor_Graficos_DALVOLOR.Charter_Grafico.TipoSeries.SerieDiaria
+            Case TipoSeries.SerieDiaria
                 Chart1.Series(nameSer).XValueType = DataVisualization.Charting.ChartValueType.DateTime
                 Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "dd/MM/yyyy"
-            Case Visor_Graficos_DALVOLOR.Charter_Grafico.TipoSeries.SerieMensual
+            Case TipoSeries.SerieMensual
                 Chart1.Series(nameSer).XValueType = DataVisualization.Charting.ChartValueType.DateTime
                 Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "MMMM yyyy"
-            Case Visor_Graficos_DALVOLOR.Charter_Grafico.TipoSeries.SerieAnual
+            Case TipoSeries.SerieAnual
                 Chart1.Series(nameSer).XValueType = DataVisualization.Charting.ChartValueType.DateTime
                 Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "yyyy"
-            Case Visor_Graficos_DALVOLOR.Charter_Grafico.TipoSeries.SerieHoraria
+            Case TipoSeries.SerieHoraria
                 Chart1.Series(nameSer).XValueType = DataVisualization.Charting.ChartValueType.DateTime
                 Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "hh:00" & vbCrLf & "dd/MM/yyyy"
-            Case Visor_Graficos_DALVOLOR.Charter_Grafico.TipoSeries.SerieString
+            Case TipoSeries.SerieString
                 Chart1.Series(nameSer).XValueType = DataVisualization.Charting.ChartValueType.Auto
         End Select
 
@@ -332,9 +332,9 @@ Public Class Charter_Grafico
     ''' <summary>
     ''' With NumSerMod = -1 a new empty series is added under nomSerie. Otherwise series NumSerMod
     ''' is renamed first, so every later step can find it by the new name. TipoGraf and TipoLinPunt
-    ''' are chart library numbers: 3 is Line and 0 is Point.
+    ''' are chart library numbers.
     ''' </summary>
-    Public Sub EditarSerie(ByVal nomSerie As String, ByVal TipoGraf As Integer, ByVal Eje As Integer, ByVal collor As Drawing.Color, Optional ByVal TipoLinPunt As Integer = 0, Optional ByVal NumSerMod As Integer = -1)
+    Public Sub EditarSerie(ByVal nomSerie As String, ByVal TipoGraf As Integer, ByVal Eje As Integer, ByVal colorSerie As Drawing.Color, Optional ByVal TipoLinPunt As Integer = 0, Optional ByVal NumSerMod As Integer = -1)
         'Cambio de nombre
         If NumSerMod = -1 Then
             Chart1.Series.Add(nomSerie)
@@ -343,13 +343,13 @@ Public Class Charter_Grafico
         End If
         'Cambia el tipo de gráfico. (Si hay varios gráficos en una misma serie no puedo hacer un cambio global)
         CambiaTipoGrafico(nomSerie, TipoGraf)
-        If TipoGraf = 3 Then
+        If TipoGraf = DataVisualization.Charting.SeriesChartType.Line Then
             CambiaTipoLinea(nomSerie, TipoLinPunt)
-        ElseIf TipoGraf = 0 Then
+        ElseIf TipoGraf = DataVisualization.Charting.SeriesChartType.Point Then
             CambiaTipoPunto(nomSerie, TipoLinPunt)
         End If
         'Para que solo tenga los puntos cuando viene del tipo punto
-        If TipoGraf <> 0 Then
+        If TipoGraf <> DataVisualization.Charting.SeriesChartType.Point Then
             Chart1.Series(nomSerie).MarkerStyle = DataVisualization.Charting.MarkerStyle.None
         End If
         'Cambio de eje. por ahora hay dos nada más (primario y secundario).
@@ -358,7 +358,7 @@ Public Class Charter_Grafico
         ' the other Y axis.
         Chart1.ChartAreas(0).RecalculateAxesScale()
         'Se le da color
-        Chart1.Series(nomSerie).Color = collor
+        Chart1.Series(nomSerie).Color = colorSerie
     End Sub
 
     Public Sub BorrarSerie(ByVal indice As Integer)
@@ -469,24 +469,24 @@ Public Class Charter_Grafico
         '*AGRUPACION: suma -> 0 * promedio -> 1
 
         '*********GESTION DE TITULOS***********************************
-        Dim tittle As String = ""
+        Dim titulo As String = ""
         Dim Datos1() As String
         Dim cod As Integer
         Dim DatosFechasD
         'Titulo principal
         If Agrupacion = 0 Then
-            tittle = TituloParentForm + "- Series acumuladas por " + LectorDatos.DameTitulosAcumula(aTipoG)
+            titulo = TituloParentForm + "- Series acumuladas por " + LectorDatos.DameTitulosAcumula(aTipoG)
         ElseIf Agrupacion = 1 Then
-            tittle = TituloParentForm + "- " + LectorDatos.DameTitulosAcumula(aTipoG) + " promedio"
+            titulo = TituloParentForm + "- " + LectorDatos.DameTitulosAcumula(aTipoG) + " promedio"
         Else
-            tittle = TituloParentForm
+            titulo = TituloParentForm
         End If
         ' Agrupacion (0 sum, 1 average) is kept in TipoAcum and aTipoG is kept in PeriodAcum.
         ' GuardaTemp writes them as TIPOACUM and PERIOACUM, and CargaTemp passes them back in this
         ' same order.
         TipoAcum = Agrupacion
         PeriodAcum = aTipoG
-        Me.ParentForm.Text = tittle
+        Me.ParentForm.Text = titulo
 
         'IMPORTANTE: SOLO PUEDE FUNCIONAR ESTO EN EL CASO DE ANUAL Y MENSUALES. 
         '**************TRATAMIENTO PARA COGER LOS NOMBRES Y VALORES DE EJE X, YA CON ESO, LIMPIO LA GRÁFICA*********************************************
@@ -531,13 +531,13 @@ Public Class Charter_Grafico
                     'el formato de visualizacion depende de la agrupacion y del codigo fecha
                     TipoDeSerie = LectorDatos.TipoSerie
                     Select Case TipoDeSerie
-                        Case 1
+                        Case TipoSeries.SerieDiaria
                             Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "dd/MM/yyyy"
-                        Case 2
+                        Case TipoSeries.SerieMensual
                             Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "MMMM yyyy"
-                        Case 3
+                        Case TipoSeries.SerieAnual
                             Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "yyyy"
-                        Case 4
+                        Case TipoSeries.SerieHoraria
                             Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "hh:00" & vbCrLf & "dd/MM/yyyy"
                     End Select
                     'y en el caso de la agrupación por meses o dias, cambiar el codigo fecha a anual o mensual
@@ -563,24 +563,24 @@ Public Class Charter_Grafico
                                     DatosFechasD(fil) = Convert.ToDateTime("1-1-" + cuent(1, va))
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "yyyy"
                                     'le cambio el codigo de fecha, y me va a ser mucho más fácil tratar cada caso con una nueva agrupación
-                                    TipoDeSerie = 3
+                                    TipoDeSerie = TipoSeries.SerieAnual
                                 End If
                             Case -3
                                 Select Case aTipoG
                                     Case 1
                                         DatosFechasD(fil) = Convert.ToDateTime(cuent(1, va) + "-" + cuent(2, va))
                                         Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "MMMM yyyy"
-                                        TipoDeSerie = 2
+                                        TipoDeSerie = TipoSeries.SerieMensual
                                     Case 2
                                         DatosFechasD(fil) = Convert.ToDateTime("1-1-" + cuent(2, va))
                                         Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "yyyy"
-                                        TipoDeSerie = 3
+                                        TipoDeSerie = TipoSeries.SerieAnual
                                 End Select
                             Case -15, -12, -11
                                 If aTipoG = 1 Then
                                     DatosFechasD(fil) = Convert.ToDateTime("1-1-" + cuent(1, va))
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "yyyy"
-                                    TipoDeSerie = 3
+                                    TipoDeSerie = TipoSeries.SerieAnual
                                 End If
                             ' Code -14 cancels aggregation. Both fields go back to 0, so
                             ' AnyadirSerie and BT_Table treat the chart as unaggregated, and the
@@ -625,10 +625,10 @@ Public Class Charter_Grafico
                     cambio = True
                     Select Case cod
                         Case 0
-                            TipoDeSerie = 5
+                            TipoDeSerie = TipoSeries.SerieString
                         Case -1
                             DatosFechasD(fil) = "Año Promedio"
-                            TipoDeSerie = 5
+                            TipoDeSerie = TipoSeries.SerieString
                         Case -2
                             Select Case aTipoG
                                 Case 0
@@ -637,24 +637,24 @@ Public Class Charter_Grafico
                                     ' from different years share one position.
                                     DatosFechasD(fil) = Convert.ToDateTime(cuent(0, vaTexto) + "-2000")
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "MMMM"
-                                    TipoDeSerie = 2
+                                    TipoDeSerie = TipoSeries.SerieMensual
                                 Case 1
                                     DatosFechasD(fil) = "Año Promedio"
-                                    TipoDeSerie = 5
+                                    TipoDeSerie = TipoSeries.SerieString
                             End Select
                         Case -3
                             Select Case aTipoG
                                 Case 0
                                     DatosFechasD(fil) = Convert.ToDateTime(cuent(0, vaTexto) + "-1-2000")
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "dd"
-                                    TipoDeSerie = 2
+                                    TipoDeSerie = TipoSeries.SerieMensual
                                 Case 1
                                     DatosFechasD(fil) = Convert.ToDateTime(cuent(1, vaTexto) + "-2000")
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "MMMM"
-                                    TipoDeSerie = 2
+                                    TipoDeSerie = TipoSeries.SerieMensual
                                 Case 2
                                     DatosFechasD(fil) = "Año Promedio"
-                                    TipoDeSerie = 5
+                                    TipoDeSerie = TipoSeries.SerieString
                             End Select
                         Case -4
                         Case -5
@@ -663,18 +663,18 @@ Public Class Charter_Grafico
                                 Case 0
                                     DatosFechasD(fil) = Convert.ToDateTime(cuent(0, vaTexto) + ":00")
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "hh:mm"
-                                    TipoDeSerie = 4
+                                    TipoDeSerie = TipoSeries.SerieHoraria
                                 Case 1
                                     DatosFechasD(fil) = Convert.ToDateTime(cuent(1, vaTexto) + "-1-2000")
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "dd"
-                                    TipoDeSerie = 2
+                                    TipoDeSerie = TipoSeries.SerieMensual
                                 Case 2
                                     DatosFechasD(fil) = Convert.ToDateTime(cuent(2, vaTexto) + "-2000")
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "MMMM"
-                                    TipoDeSerie = 2
+                                    TipoDeSerie = TipoSeries.SerieMensual
                                 Case 3
                                     DatosFechasD(fil) = "Año Promedio"
-                                    TipoDeSerie = 5
+                                    TipoDeSerie = TipoSeries.SerieString
                             End Select
                         Case -9
                         Case -15, -12, -11
@@ -682,10 +682,10 @@ Public Class Charter_Grafico
                                 Case 0
                                     DatosFechasD(fil) = Convert.ToDateTime(cuent(0, vaTexto) + "-2000")
                                     Chart1.ChartAreas(0).AxisX.LabelStyle.Format = "MMMM"
-                                    TipoDeSerie = 2
+                                    TipoDeSerie = TipoSeries.SerieMensual
                                 Case 1
                                     DatosFechasD(fil) = "Año Promedio" 'ya he averiguado el año promedio
-                                    TipoDeSerie = 5
+                                    TipoDeSerie = TipoSeries.SerieString
                             End Select
                         Case -14
                             'las series diarias no se pueden pasar a promedio
@@ -933,8 +933,8 @@ VoleVuelta:
         Dim correcto As Boolean = False
         Dim coloract As Drawing.Color
 
-        Dim ValorLineaTipo As Integer
-        Dim valorTituloAcum As Integer
+        Dim valorPeriodAcum As Integer
+        Dim valorTipoAcum As Integer
         Dim leyendX
         ' Starting from Nothing lets Serie_Resultado grow index by index alongside the series.
         Serie_Resultado = Nothing
@@ -1024,13 +1024,13 @@ VoleVuelta:
             valor = XML1.DameValor("EJE_X", 0)
             If Not valor = Nothing And valor <> "False" Then
                 Chart1.ChartAreas("ChartArea1").AxisX.Title = valor
-                Dim drawFont As New Font("Comic Sanz MS", 8, System.Drawing.FontStyle.Bold)
+                Dim drawFont As New Font("Comic Sans MS", 8, System.Drawing.FontStyle.Bold)
                 Chart1.ChartAreas("ChartArea1").AxisX.TitleFont = drawFont
             End If
             valor = XML1.DameValor("EJE_Y", 0)
             If Not valor = Nothing And valor <> "False" Then
                 Chart1.ChartAreas("ChartArea1").AxisY.Title = valor
-                Dim drawFont As New Font("Comic Sanz MS", 8, System.Drawing.FontStyle.Bold)
+                Dim drawFont As New Font("Comic Sans MS", 8, System.Drawing.FontStyle.Bold)
                 Chart1.ChartAreas("ChartArea1").AxisY.TitleFont = drawFont
                 Chart1.ChartAreas("ChartArea1").AxisY.TextOrientation = DataVisualization.Charting.TextOrientation.Rotated270
             End If
@@ -1040,18 +1040,18 @@ VoleVuelta:
                 If Chart1.Titles.Count = 0 Then
                     Chart1.Titles.Add("Grafico")
                 End If
-                Dim drawFont As New Font("Comic Sanz MS", 12, System.Drawing.FontStyle.Bold)
+                Dim drawFont As New Font("Comic Sans MS", 12, System.Drawing.FontStyle.Bold)
                 Chart1.Titles(0).Font = drawFont
                 Chart1.Titles(0).Text = valor
             End If
-            ValorLineaTipo = CInt(XML1.DameValor("PERIOACUM", 0))
-            valorTituloAcum = CInt(XML1.DameValor("TIPOACUM", 0))
-            If ValorLineaTipo = 0 And valorTituloAcum = 0 Then
+            valorPeriodAcum = CInt(XML1.DameValor("PERIOACUM", 0))
+            valorTipoAcum = CInt(XML1.DameValor("TIPOACUM", 0))
+            If valorPeriodAcum = 0 And valorTipoAcum = 0 Then
                 Me.ParentForm.Text = TituloParentForm
             Else
                 ' PERIOACUM goes back in as aTipoG and TIPOACUM as Agrupacion, the same roles
                 ' CrearNuevoGraf gave them when they were saved.
-                CrearNuevoGraf(ValorLineaTipo, valorTituloAcum)
+                CrearNuevoGraf(valorPeriodAcum, valorTipoAcum)
             End If
             Chart1.ChartAreas(0).CursorX.IsUserSelectionEnabled = True
             Chart1.ChartAreas(0).CursorY.IsUserSelectionEnabled = True
@@ -1159,12 +1159,6 @@ VoleVuelta:
             ModuleEdicion.PuestaEnBlanco()
         Catch ex As Exception
         End Try
-
-        Try
-
-        Catch ex As Exception
-
-        End Try
     End Sub
 
     Public Sub AjustarDisenyo(ByVal tiposSerie As Integer)
@@ -1175,16 +1169,15 @@ VoleVuelta:
 
         'AJUSTE DEL INTERVALO DE LA LEY DE SERIE
         Select Case tiposSerie
-            ' tiposSerie uses the TipoSeries numbers, from 1 (SerieDiaria) to 5 (SerieString).
-            Case 1
+            Case TipoSeries.SerieDiaria
                 Chart1.ChartAreas(0).AxisX.IntervalType = DataVisualization.Charting.DateTimeIntervalType.Days
-            Case 2
+            Case TipoSeries.SerieMensual
                 Chart1.ChartAreas(0).AxisX.IntervalType = DataVisualization.Charting.DateTimeIntervalType.Months
-            Case 3
+            Case TipoSeries.SerieAnual
                 Chart1.ChartAreas(0).AxisX.IntervalType = DataVisualization.Charting.DateTimeIntervalType.Years
-            Case 4
+            Case TipoSeries.SerieHoraria
                 Chart1.ChartAreas(0).AxisX.IntervalType = DataVisualization.Charting.DateTimeIntervalType.Hours
-            Case 5
+            Case TipoSeries.SerieString
                 Chart1.ChartAreas(0).AxisX.IntervalType = DataVisualization.Charting.DateTimeIntervalType.Auto
         End Select
         'Deja adaptable las categorias de fecha
@@ -1285,24 +1278,24 @@ VoleVuelta:
                 inicio = False
             End If
             ' Aquí no existe inicio, es porque ya estoy metiendo zoom, así que hay q vigilar q el tamaño no sea 0
-            Dim sizee As Integer
+            Dim tamanyo As Integer
 
             ' ScaleView.Size is NaN until a view exists, and CInt of NaN throws, which is why the
             ' first step seeds it with the axis maximum. Each step divides by 1.5 and rounds, so
             ' 90 becomes 60, then 40, then 27.
-            sizee = CInt(Chart1.ChartAreas(0).AxisX.ScaleView.Size / 1.5)
-            Chart1.ChartAreas(0).AxisX.ScaleView.Size = sizee
+            tamanyo = CInt(Chart1.ChartAreas(0).AxisX.ScaleView.Size / 1.5)
+            Chart1.ChartAreas(0).AxisX.ScaleView.Size = tamanyo
             ' The > 0 test is False for NaN, so a secondary axis without a view is left alone.
             If Chart1.ChartAreas(0).AxisX2.ScaleView.Size > 0 Then
-                sizee = CInt(Chart1.ChartAreas(0).AxisX2.ScaleView.Size / 1.5)
-                Chart1.ChartAreas(0).AxisX2.ScaleView.Size = sizee
+                tamanyo = CInt(Chart1.ChartAreas(0).AxisX2.ScaleView.Size / 1.5)
+                Chart1.ChartAreas(0).AxisX2.ScaleView.Size = tamanyo
             End If
 
-            sizee = CInt(Chart1.ChartAreas(0).AxisY.ScaleView.Size / 1.5)
-            Chart1.ChartAreas(0).AxisY.ScaleView.Size = sizee
+            tamanyo = CInt(Chart1.ChartAreas(0).AxisY.ScaleView.Size / 1.5)
+            Chart1.ChartAreas(0).AxisY.ScaleView.Size = tamanyo
             If Chart1.ChartAreas(0).AxisY2.ScaleView.Size > 0 Then
-                sizee = CInt(Chart1.ChartAreas(0).AxisY2.ScaleView.Size / 1.5)
-                Chart1.ChartAreas(0).AxisY2.ScaleView.Size = sizee
+                tamanyo = CInt(Chart1.ChartAreas(0).AxisY2.ScaleView.Size / 1.5)
+                Chart1.ChartAreas(0).AxisY2.ScaleView.Size = tamanyo
             End If
 
         End If
@@ -1312,24 +1305,24 @@ VoleVuelta:
     Public Sub ZoomOut()
         'Solo me hace el Zoom Out si he acabado el proceso de cargar Series en el chart
         If Chart1.Series.Count <> 0 Then
-            Dim sizee As Integer
+            Dim tamanyo As Integer
 
             ' While inicio is True the sizes may still be NaN, so nothing changes.
             If Not (inicio) Then
                 ' 1.55 is slightly more than ZoomIn's 1.5, so zooming out overshoots. 60 goes to
                 ' 93, which is past a maximum of 90, and the X view resets below.
-                sizee = CInt(Chart1.ChartAreas(0).AxisX.ScaleView.Size * 1.55)
-                Chart1.ChartAreas(0).AxisX.ScaleView.Size = sizee
+                tamanyo = CInt(Chart1.ChartAreas(0).AxisX.ScaleView.Size * 1.55)
+                Chart1.ChartAreas(0).AxisX.ScaleView.Size = tamanyo
                 If Chart1.ChartAreas(0).AxisX2.ScaleView.Size > 0 Then
-                    sizee = CInt(Chart1.ChartAreas(0).AxisX2.ScaleView.Size * 1.55)
-                    Chart1.ChartAreas(0).AxisX2.ScaleView.Size = sizee
+                    tamanyo = CInt(Chart1.ChartAreas(0).AxisX2.ScaleView.Size * 1.55)
+                    Chart1.ChartAreas(0).AxisX2.ScaleView.Size = tamanyo
                 End If
 
-                sizee = CInt(Chart1.ChartAreas(0).AxisY.ScaleView.Size * 1.55)
-                Chart1.ChartAreas(0).AxisY.ScaleView.Size = sizee
+                tamanyo = CInt(Chart1.ChartAreas(0).AxisY.ScaleView.Size * 1.55)
+                Chart1.ChartAreas(0).AxisY.ScaleView.Size = tamanyo
                 If Chart1.ChartAreas(0).AxisY2.ScaleView.Size > 0 Then
-                    sizee = CInt(Chart1.ChartAreas(0).AxisY2.ScaleView.Size * 1.55)
-                    Chart1.ChartAreas(0).AxisY2.ScaleView.Size = sizee
+                    tamanyo = CInt(Chart1.ChartAreas(0).AxisY2.ScaleView.Size * 1.55)
+                    Chart1.ChartAreas(0).AxisY2.ScaleView.Size = tamanyo
                 End If
 
                 If Chart1.ChartAreas(0).AxisX.ScaleView.Size >= Chart1.ChartAreas(0).AxisX.Maximum Then
@@ -1367,10 +1360,6 @@ VoleVuelta:
         inicio = True
         ' Setting contaZoom to 0 restarts wheel zoom from the full view.
         contaZoom = 0
-        Try
-
-        Catch ex As Exception
-        End Try
     End Sub
 
     Private Sub Chart1_AxisScrollBarClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.DataVisualization.Charting.ScrollBarEventArgs) Handles Chart1.AxisScrollBarClicked
@@ -1382,15 +1371,15 @@ VoleVuelta:
         End If
     End Sub
 
-    Private Sub Chart1_MouseWhell(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseWheel
+    Private Sub Chart1_MouseWheel(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseWheel
         'Si se ha desactivado la posiblidad de usar el Zoom del gráfico con el mouse no me deja hacer zoom y vuelve.
         If Not (Zoomable) Then
             Exit Sub
         End If
         Dim sign = Math.Sign(e.Delta)
         ' Axis values under the cursor are rounded to whole numbers.
-        Dim desayto As Integer = Chart1.ChartAreas(0).AxisY.PixelPositionToValue(e.Y)
-        Dim desaxto As Integer = Chart1.ChartAreas(0).AxisX.PixelPositionToValue(e.X)
+        Dim valorY As Integer = Chart1.ChartAreas(0).AxisY.PixelPositionToValue(e.Y)
+        Dim valorX As Integer = Chart1.ChartAreas(0).AxisX.PixelPositionToValue(e.X)
         If sign > 0 Then
             ' A wheel step up past 0.8 is ignored, and a step down to 0 or below returns to the
             ' full view.
@@ -1408,16 +1397,16 @@ VoleVuelta:
             End If
         End If
 
-        If desaxto > 0 Then
+        If valorX > 0 Then
             ' The window runs from (0.05 + contaZoom) to (1.95 - contaZoom) times the value under
             ' the cursor, so it narrows around that value as contaZoom rises. At X = 100,
             ' contaZoom 0.05 gives 10 to 190 and 0.8 gives 85 to 115. The width scales with the
             ' value itself, not with the axis range, and an axis whose value under the cursor is 0
             ' or less is not zoomed.
-            Chart1.ChartAreas(0).AxisX.ScaleView.Zoom(desaxto * (0.05 + contaZoom), desaxto * (1.95 - contaZoom))
+            Chart1.ChartAreas(0).AxisX.ScaleView.Zoom(valorX * (0.05 + contaZoom), valorX * (1.95 - contaZoom))
         End If
-        If desayto > 0 Then
-            Chart1.ChartAreas(0).AxisY.ScaleView.Zoom(desayto * (0.05 + contaZoom), desayto * (1.95 - contaZoom))
+        If valorY > 0 Then
+            Chart1.ChartAreas(0).AxisY.ScaleView.Zoom(valorY * (0.05 + contaZoom), valorY * (1.95 - contaZoom))
         End If
 
     End Sub
@@ -1605,8 +1594,8 @@ VoleVuelta:
                     Exit Sub
                 End If
 
-                Dim ValorLineaTipo As Integer = 0
-                Dim valorTituloAcum As Integer = 0
+                Dim numLinea As Integer = 0
+                Dim numPunto As Integer = 0
 
 
                 For i As Integer = 0 To Chart1.Series.Count - 1
@@ -1614,12 +1603,12 @@ VoleVuelta:
                     Chart1.Series(i).ChartType = System.Convert.ToInt32(valor)
 
                     If Chart1.Series(i).ChartType = DataVisualization.Charting.SeriesChartType.Line Then
-                        valor = XML1.DameValor("TIPO_LIN", ValorLineaTipo)
-                        ValorLineaTipo = ValorLineaTipo + 1
+                        valor = XML1.DameValor("TIPO_LIN", numLinea)
+                        numLinea = numLinea + 1
                         Chart1.Series(i).BorderDashStyle = CType(valor, DataVisualization.Charting.ChartDashStyle)
                     ElseIf Chart1.Series(i).ChartType = DataVisualization.Charting.SeriesChartType.Point Then
-                        valor = XML1.DameValor("TIPO_PUNTO", valorTituloAcum)
-                        valorTituloAcum = valorTituloAcum + 1
+                        valor = XML1.DameValor("TIPO_PUNTO", numPunto)
+                        numPunto = numPunto + 1
                         Chart1.Series(i).MarkerStyle = CType(valor, DataVisualization.Charting.MarkerStyle)
                     End If
 
@@ -1662,10 +1651,10 @@ VoleVuelta:
 #End Region
 
     Public Sub Chart1_DoubleClick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Chart1.DoubleClick
-        Dim form2 As System.Windows.Forms.Form = Me.ParentForm
+        Dim formPadre As System.Windows.Forms.Form = Me.ParentForm
         ' Only the main window, Application.OpenForms(0), opens copies. Double-clicking inside a
         ' copy does nothing.
-        If form2 Is Application.OpenForms.Item(0) Then
+        If formPadre Is Application.OpenForms.Item(0) Then
             secondChart = secondChart + 1
             Dim nuevoForm As New System.Windows.Forms.Form
             Dim nuevochart = New Charter_Grafico
@@ -1772,7 +1761,7 @@ VoleVuelta:
         End Set
     End Property
 
-    Public Property FondoTransaparent() As Boolean
+    Public Property FondoTransparente() As Boolean
         Get
             Return mbFondoTrans
         End Get
@@ -1803,7 +1792,7 @@ VoleVuelta:
             ReDim PuntoSSeleccionada(0)
         ElseIf Not e.Button = System.Windows.Forms.MouseButtons.Right Then
             Try
-                If Not desseleccionad Then
+                If Not deseleccionado Then
                     ' This runs after MouseDown has appended a name. The old marker goes into the
                     ' matching last slot before the square replaces it. Any failure, such as when
                     ' nothing is selected, is ignored.
@@ -1813,7 +1802,7 @@ VoleVuelta:
                     ModuleEdicion.CB_Series.SelectedIndex = Chart1.Series.IndexOf(SerieSeleccionada(SerieSeleccionada.Length - 1))
                     formPrincipal.TB_Menus.SelectedTab = formPrincipal.TB_Menus.TabPages("TP_Edition")
                 End If
-                desseleccionad = False
+                deseleccionado = False
 
             Catch ex As Exception
             End Try
@@ -1823,17 +1812,17 @@ VoleVuelta:
     ''' The selection is kept in two parallel arrays: SerieSeleccionada holds series names and
     ''' PuntoSSeleccionada holds the marker each series had before it was selected. MouseDown only
     ''' adds or removes a name. Chart1_MouseUp then stores the old marker in the last slot and draws
-    ''' the selection square. desseleccionad tells MouseUp to skip that step after a deselect or a
+    ''' the selection square. deseleccionado tells MouseUp to skip that step after a deselect or a
     ''' legend right-click.
     ''' </summary>
     Private Sub Chart1_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Chart1.MouseDown
         hitResult = Chart1.HitTest(e.X, e.Y)
         If e.Button = System.Windows.Forms.MouseButtons.Right Then
-            Dim form2 As System.Windows.Forms.Form = Me.ParentForm
+            Dim formPadre As System.Windows.Forms.Form = Me.ParentForm
             Dim pt As Drawing.Point
-            If form2 Is Application.OpenForms.Item(0) Then
+            If formPadre Is Application.OpenForms.Item(0) Then
                 ' The offsets depend on barraSup (30 or 55 down) and on whether the split panel is
-                ' collapsed (8 or SplitWith + 12 across). Only the main form,
+                ' collapsed (8 or mSplitWidth + 12 across). Only the main form,
                 ' Application.OpenForms(0), gets these adjustments; charts in other windows always
                 ' use 8 and 30.
                 If Not (barraSup) Then
@@ -1841,7 +1830,7 @@ VoleVuelta:
                         pt.X = Me.ParentForm.Location.X + e.X + 8
                         pt.Y = Me.ParentForm.Location.Y + e.Y + 30
                     Else
-                        pt.X = Me.ParentForm.Location.X + e.X + SplitWith + 12
+                        pt.X = Me.ParentForm.Location.X + e.X + mSplitWidth + 12
                         pt.Y = Me.ParentForm.Location.Y + e.Y + 30
                     End If
                 Else
@@ -1849,7 +1838,7 @@ VoleVuelta:
                         pt.X = Me.ParentForm.Location.X + e.X + 8
                         pt.Y = Me.ParentForm.Location.Y + e.Y + 55
                     Else
-                        pt.X = Me.ParentForm.Location.X + e.X + SplitWith + 12
+                        pt.X = Me.ParentForm.Location.X + e.X + mSplitWidth + 12
                         pt.Y = Me.ParentForm.Location.Y + e.Y + 55
                     End If
                 End If
@@ -1861,7 +1850,7 @@ VoleVuelta:
             ' The legend menu handlers act on hitResult, which MouseMove also overwrites. The
             ' series they act on is therefore the one from the latest hit test on the chart.
             If hitResult.ChartElementType = DataVisualization.Charting.ChartElementType.LegendItem Then
-                desseleccionad = True
+                deseleccionado = True
                 CMS_Leyenda.Show(pt)
             ElseIf Chart1.Series.Count > 0 Then
                 ContextMenuStrip1.Show(pt)
@@ -1884,7 +1873,7 @@ VoleVuelta:
                 Else
                     ReDim Preserve SerieSeleccionada(SerieSeleccionada.Length - 2), PuntoSSeleccionada(PuntoSSeleccionada.Length - 2)
                 End If
-                desseleccionad = True
+                deseleccionado = True
             Else
                 ' Both arrays grow by one slot. The new marker slot is filled on MouseUp.
                 ReDim Preserve SerieSeleccionada(SerieSeleccionada.Length), PuntoSSeleccionada(PuntoSSeleccionada.Length)
@@ -1905,9 +1894,9 @@ VoleVuelta:
         End If
     End Sub
 
-    Public Function CompruebaSeleccion(ByVal seri As String) As Integer
+    Public Function CompruebaSeleccion(ByVal nombreSerie As String) As Integer
         For i As Integer = 0 To SerieSeleccionada.Length - 1
-            If SerieSeleccionada(i) = seri Then
+            If SerieSeleccionada(i) = nombreSerie Then
                 Return i
             End If
         Next
@@ -2023,11 +2012,11 @@ VoleVuelta:
     End Sub
 
     Private Sub EditarToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles EditarToolStripMenuItem.Click
-        Dim pad1 As Windows.Forms.TabPage
+        Dim pagina As Windows.Forms.TabPage
         Try
-            pad1 = ModuleEdicion.Parent()
-            Dim navegador As TabControl = pad1.Parent()
-            navegador.SelectedTab = pad1
+            pagina = ModuleEdicion.Parent()
+            Dim navegador As TabControl = pagina.Parent()
+            navegador.SelectedTab = pagina
             ModuleEdicion.CB_Series.SelectedIndex = Chart1.Series.IndexOf(hitResult.Series.Name.ToString())
         Catch ex As Exception
             MsgBox("Debe mostrar primero la pestaña 'Edición' desde el menú 'Ver' en la barra superior.")
@@ -2107,14 +2096,14 @@ VoleVuelta:
         ' The aggregation is redone before the table opens. The table gets the data's date code
         ' only when the chart is unaggregated, and 0 otherwise.
         CrearNuevoGraf(PeriodAcum, TipoAcum)
-        Dim TableTable As New TablaResumen
-        TableTable.AsignarGrafico = Me
+        Dim Tabla As New TablaResumen
+        Tabla.AsignarGrafico = Me
         If PeriodAcum = 0 And TipoAcum = 0 Then
-            TableTable.CodigoFecha = LectorDatos.CodFecha
+            Tabla.CodigoFecha = LectorDatos.CodFecha
         Else
-            TableTable.CodigoFecha = 0
+            Tabla.CodigoFecha = 0
         End If
-        TableTable.Show()
+        Tabla.Show()
     End Sub
 
 #End Region

@@ -136,22 +136,22 @@ Public Class Charter_Observados
 
     ''' <summary>
     ''' Warns once if a later row repeats the whole combination of an earlier row whose first column
-    ''' is nam1Colum. With rows (X,a,b) and (X,a,b), the message appears. With (X,a,b) and (X,a,c),
+    ''' is nombreCol1. With rows (X,a,b) and (X,a,b), the message appears. With (X,a,b) and (X,a,c),
     ''' it does not.
     ''' </summary>
-    Public Sub BuscarRepetidos(ByVal nam1Colum As String)
+    Public Sub BuscarRepetidos(ByVal nombreCol1 As String)
         Dim NumeroEtiquetasDespleg As Integer = LectorDatos.DameEtiquetasDespleg_Obs().Length
         ' Holds columns 1..N-1. With a single label the array is empty and no warning is ever
         ' raised.
         Dim _value(NumeroEtiquetasDespleg - 2) As String
         Dim _repe As Boolean = False
         For i = 0 To DT_Contenido.Rows.Count - 1
-            If DT_Contenido.Rows(i).Item(0).ToString() = nam1Colum Then
+            If DT_Contenido.Rows(i).Item(0).ToString() = nombreCol1 Then
                 For k = 0 To NumeroEtiquetasDespleg - 2
                     _value(k) = DT_Contenido.Rows(i).Item(k + 1).ToString()
                 Next
                 For j = i + 1 To DT_Contenido.Rows.Count - 1
-                    If DT_Contenido.Rows(j).Item(0).ToString() = nam1Colum Then
+                    If DT_Contenido.Rows(j).Item(0).ToString() = nombreCol1 Then
                         For k = 0 To NumeroEtiquetasDespleg - 2
                             ' In a single-line If, both statements after Else belong to the Else
                             ' branch, so the loop stops at the first differing column and _repe

@@ -133,9 +133,9 @@ Public Class Charter_Opciones
     Private Sub CkB_Fondo_CheckedChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CkB_Fondo.CheckedChanged
         'Control del CheckBox
         If CkB_Fondo.Checked Then
-            GrafPrincipal.FondoTransaparent = False
+            GrafPrincipal.FondoTransparente = False
         Else
-            GrafPrincipal.FondoTransaparent = True
+            GrafPrincipal.FondoTransparente = True
         End If
     End Sub
 

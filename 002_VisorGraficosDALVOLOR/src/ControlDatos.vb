@@ -321,7 +321,7 @@ Public Class ControlDatos
     End Function
 
     ''' <summary>Under code -12: the months as shown to the user, one per value.</summary>
-    Public Function DameVetorMeses() As String()
+    Public Function DameVectorMeses() As String()
         Return mResultados.Leyenda
     End Function
 

@@ -347,7 +347,7 @@ Partial Class Form1
         'Charter_Grafico1
         '
         resources.ApplyResources(Me.Charter_Grafico1, "Charter_Grafico1")
-        Me.Charter_Grafico1.FondoTransaparent = True
+        Me.Charter_Grafico1.FondoTransparente = True
         Me.Charter_Grafico1.LeyendaSeries = False
         Me.Charter_Grafico1.Name = "Charter_Grafico1"
         Me.Charter_Grafico1.TituloEjeX = ""

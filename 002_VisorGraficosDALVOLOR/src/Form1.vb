@@ -71,7 +71,7 @@ Public Class Form1
         Charter_Resumenes1.AsignarGrafico = Charter_Grafico1
 
         ' Initial panel width. SplitContainer1_SplitterMoved keeps it current afterwards.
-        Charter_Grafico1.SplitWittth = SplitContainer1.Panel1.Width
+        Charter_Grafico1.SplitWidth = SplitContainer1.Panel1.Width
 
 
         Dim lector As New LectorComandos()
@@ -808,7 +808,7 @@ Public Class Form1
     End Sub
 
     Private Sub SplitContainer1_SplitterMoved(ByVal sender As System.Object, ByVal e As System.Windows.Forms.SplitterEventArgs) Handles SplitContainer1.SplitterMoved
-        Charter_Grafico1.SplitWittth = SplitContainer1.Panel1.Width
+        Charter_Grafico1.SplitWidth = SplitContainer1.Panel1.Width
 
     End Sub
 
