@@ -3,7 +3,7 @@ Class FuncionesEspeciales
     ''' Pastes tab-separated clipboard rows into the grid, starting at its first row and second
     ''' column. Any exception ends the paste with a message and keeps the cells already written.
     ''' </summary>
-    Public Function PegarTablaDePortapapeles(ByRef xTabla As DataGridView, ByRef dtOrig As DataTable)
+    Public Sub PegarTablaDePortapapeles(ByRef xTabla As DataGridView, ByRef dtOrig As DataTable)
         Try
             With xTabla
                 Dim lF As Integer = 0
@@ -42,5 +42,5 @@ Class FuncionesEspeciales
             MsgBox(ex.Message, MsgBoxStyle.Critical, My.Resources.Atencion)
         End Try
 
-    End Function
+    End Sub
 End Class

@@ -2,12 +2,10 @@ Imports System.Xml
 
 Class LectorComandos
 
-    Private mXMLDoc
+    Private mXMLDoc As New XmlDocument
     Public Sub New()
-        Dim lxDoc As New XmlDocument
         ' With no resolver, external references in the document are not fetched.
-        lxDoc.XmlResolver = Nothing
-        mXMLDoc = lxDoc
+        mXMLDoc.XmlResolver = Nothing
     End Sub
 
     ''' <summary>
@@ -17,11 +15,11 @@ Class LectorComandos
     Public Function Lee(ByVal lsComando As String) As Boolean
         Lee = False
         Try
-            mXMLDoc.load(lsComando)
+            mXMLDoc.Load(lsComando)
             Return (True)
         Catch ex1 As Exception
             Try
-                mXMLDoc.loadXML(lsComando)
+                mXMLDoc.LoadXml(lsComando)
                 Return (True)
             Catch ex2 As Exception
                 Return (False)
@@ -32,7 +30,7 @@ Class LectorComandos
     Public Function DameValor(ByRef lsNode As String, Optional ByVal indice As Integer = 0) As String
         Dim lxNL As XmlNodeList
         Try
-            lxNL = mXMLDoc.getElementsByTagName(lsNode)
+            lxNL = mXMLDoc.GetElementsByTagName(lsNode)
 
             ' A missing element gives the text "False", and any failure gives an empty string.
             If lxNL.Count = 0 Then Return ("False")

@@ -33,9 +33,8 @@ Public Class TablaResumen
         ' Fill is switched on again only for the monthly layout.
         DG_Tabla.AutoSizeColumnsMode =
             DataGridViewAutoSizeColumnsMode.None
-        ' The stored code is matched against Periodo after adding 15, so a code of c is looked up
-        ' as c + 15.
-        Select Case mCodFecha - (-15)
+        ' The stored code is matched against Periodo after adding 15.
+        Select Case mCodFecha + 15
             Case Periodo.Mensual, Periodo.Hidro
                 TablaGrf.Columns.Add("Año", Type.GetType("System.String"))
                 TablaGrf.Columns.Add("Oct", Type.GetType("System.Double"))
@@ -58,8 +57,7 @@ Public Class TablaResumen
                 Dim lContMes As Integer = 0
                 Dim lSumaValores As Double = 0.0
                 Dim valores(11) As Double
-                Dim Serie As New Series
-                Serie = GrafPrincipal.Chart1.Series(CB_Series.SelectedIndex)
+                Dim Serie As Series = GrafPrincipal.Chart1.Series(CB_Series.SelectedIndex)
                 For j As Integer = 0 To Serie.Points.Count - 1
                     ' Every 12 points start a new year row. Points are taken in order, with the
                     ' first filling the Oct column.
