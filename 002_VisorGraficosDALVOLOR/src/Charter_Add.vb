@@ -735,7 +735,7 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
             End If
         Next
         '
-        Dim BooleanExit As Boolean = False
+        Dim encontrada As Boolean = False
         ' Stays -1 when no row matches. When several rows match, the first one wins.
         Dim fila As Integer = -1
         '
@@ -744,20 +744,20 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
             For j As Integer = (num_campos - 1) To 0 Step -1
                 '
                 If DT_Contenido.Rows(i).Item(j + num_campos) = Array_codi_propi(j) Then
-                    BooleanExit = True
+                    encontrada = True
                 Else
-                    BooleanExit = False
+                    encontrada = False
                     Exit For
                 End If
             Next
             '
-            If BooleanExit Then
+            If encontrada Then
                 fila = i
                 Exit For
             End If
         Next
         '
-        If Not BooleanExit Then
+        If Not encontrada Then
             MsgBox("No se encuentra ninguna serie con esa combinación de resultados para graficar.", , My.Resources.Atencion)
         Else
             ' SI NO es de la serie de reserva, buscar repetidos para avisar
@@ -819,7 +819,7 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
                     ' The bound is inclusive, giving numSerieAdd + 1 series. Series index contSe
                     ' lines up with its colour because the chart was emptied first.
                     For contSe = 0 To numSerieAdd
-                        GrafPrincipal.AnyadirSerie(LectorDatos.DameVetorValoresX(fila + contSe), (fila + contSe))      ' (names, (fila + contSe))
+                        GrafPrincipal.AnyadirSerie(LectorDatos.DameVectorValoresX(fila + contSe), (fila + contSe))      ' (names, (fila + contSe))
                         GrafPrincipal.Chart1.Series(contSe).Color = vtColores(contSe)
                     Next
                     Dim CodMet As Integer = 0
@@ -872,7 +872,7 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
                         Dim VectDat As String() = LectorDatos(fila + i)
                         ' X is 100 minus the row's X value, e.g. 25 becomes 75. Y is the row's
                         ' value for the chosen month, picked by its position in CB_SR_Meses.
-                        GrafPrincipal.Chart1.Series(k).Points.AddXY((100 - LectorDatos.DameVetorValoresX(fila + i)), VectDat(CB_SR_Meses.SelectedIndex))
+                        GrafPrincipal.Chart1.Series(k).Points.AddXY((100 - LectorDatos.DameVectorValoresX(fila + i)), VectDat(CB_SR_Meses.SelectedIndex))
                     Next
                     GrafPrincipal.CargarSeriesEdicion("")
                     '
@@ -904,16 +904,16 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
         Dim width As Integer
         Dim g As Graphics = ComboBox.CreateGraphics()
         Dim useProperty As Boolean = Not (ComboBox.DataSource Is Nothing OrElse ComboBox.DisplayMember = "")
-        Dim monitorVal As String
+        Dim texto As String
         Dim scrollWidth As Integer = ComboBox.Width
         For i As Integer = 0 To ComboBox.Items.Count - 1
             'obtains the maximum width that can take
             If useProperty Then
-                monitorVal = DirectCast(DirectCast(ComboBox.Items(i), DataRowView).Item(ComboBox.DisplayMember), String)
+                texto = DirectCast(DirectCast(ComboBox.Items(i), DataRowView).Item(ComboBox.DisplayMember), String)
             Else
-                monitorVal = DirectCast(ComboBox.Items(i), String)
+                texto = DirectCast(ComboBox.Items(i), String)
             End If
-            width = CInt(g.MeasureString(monitorVal, ComboBox.Font).Width)
+            width = CInt(g.MeasureString(texto, ComboBox.Font).Width)
             If width > scrollWidth Then
                 scrollWidth = width
             End If
@@ -922,22 +922,21 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
         g.Dispose()
     End Sub
     ''
-    Sub vectorColor(ByVal numSri As Integer)
-        ' Builds numSri + 1 colours, one per plotted series, running from red through yellow,
-        ' green and cyan to blue. With three arguments FromArgb takes red, green and blue, so here
-        ' A holds red, R holds green and V holds blue. Example: numSri = 4 gives dive = 255 and
-        ' the colours (200,0,0), (255,255,0), (0,255,0), (0,255,255), (0,0,255).
-        ReDim vtColores(0 To numSri)
-        Dim A As Integer = 255
-        Dim R As Integer = 0
-        Dim V As Integer = 0
-        vtColores(0) = Color.FromArgb(200, R, V)
+    Sub vectorColor(ByVal numSeries As Integer)
+        ' Builds numSeries + 1 colours, one per plotted series, running from red through yellow,
+        ' green and cyan to blue. Example: numSeries = 4 gives dive = 255 and the colours
+        ' (200,0,0), (255,255,0), (0,255,0), (0,255,255), (0,0,255).
+        ReDim vtColores(0 To numSeries)
+        Dim Rojo As Integer = 255
+        Dim Verde As Integer = 0
+        Dim Azul As Integer = 0
+        vtColores(0) = Color.FromArgb(200, Verde, Azul)
         ' A single series needs only the first colour. Returning here also avoids dividing by zero
         ' below.
-        If numSri = 0 Then Exit Sub
+        If numSeries = 0 Then Exit Sub
         '
         Dim divCol As Long = (256 * 4) - 4
-        Dim dive As Double = divCol / (numSri)
+        Dim dive As Double = divCol / (numSeries)
         '
         Dim div1 As Long = Fix(255 / dive)
         Dim res1 As Long = (255 - (dive * div1))
@@ -951,29 +950,29 @@ FinBucles:          If NumResultado = False Then ''No hay resultados a dibujar
         'Primer tramo (B)
         Dim j As Long
         For j = 1 To div1
-            R = dive * j
-            vtColores(j) = Color.FromArgb(Fix(A), Fix(R), Fix(V))
+            Verde = dive * j
+            vtColores(j) = Color.FromArgb(Fix(Rojo), Fix(Verde), Fix(Azul))
         Next
         'Segundo tramo (R)
-        R = 255
+        Verde = 255
         For j = 0 To div2 - 1
-            A = (255 - (dive - res1) - (dive * j))
-            vtColores(div1 + j + 1) = Color.FromArgb(Fix(A), Fix(R), Fix(V))
+            Rojo = (255 - (dive - res1) - (dive * j))
+            vtColores(div1 + j + 1) = Color.FromArgb(Fix(Rojo), Fix(Verde), Fix(Azul))
         Next
         'Tercer tramo (V)
-        A = 0
+        Rojo = 0
         For j = 0 To div3 - 1
-            V = ((dive * j) + dive - res2)
-            vtColores(div1 + j + div2 + 1) = Color.FromArgb(Fix(A), Fix(R), Fix(V))
+            Azul = ((dive * j) + dive - res2)
+            vtColores(div1 + j + div2 + 1) = Color.FromArgb(Fix(Rojo), Fix(Verde), Fix(Azul))
         Next
         'Cuarto tramo (B)
-        V = 255
+        Azul = 255
         For j = 0 To div4 - 2
-            R = (255 - (dive * j) - (dive - res3))
-            vtColores(j + div1 + div2 + div3 + 1) = Color.FromArgb(Fix(A), Fix(R), Fix(V))
+            Verde = (255 - (dive * j) - (dive - res3))
+            vtColores(j + div1 + div2 + div3 + 1) = Color.FromArgb(Fix(Rojo), Fix(Verde), Fix(Azul))
         Next
         ' The last series is always pure blue, whatever the ramps wrote into this slot.
-        vtColores(numSri) = Color.FromArgb(0, 0, 255)
+        vtColores(numSeries) = Color.FromArgb(0, 0, 255)
     End Sub
     ' Nuevo para el aquatool
     Public Sub seleccionarCB()

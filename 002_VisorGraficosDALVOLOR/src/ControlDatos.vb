@@ -326,7 +326,7 @@ Public Class ControlDatos
     End Function
 
     ''' <summary>Under code -12: the row's X value, a probability.</summary>
-    Public Function DameVetorValoresX(ByVal fila As Integer) As Double
+    Public Function DameVectorValoresX(ByVal fila As Integer) As Double
         Return ArchivoDeFila(fila).ValoresX(fila)
     End Function
 End Class

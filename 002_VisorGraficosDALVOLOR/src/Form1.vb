@@ -3,7 +3,7 @@ Imports System.IO
 Public Class Form1
 
     Public Nocargar As Boolean = True
-    Public ArchIncorr As Boolean = False
+    Public ArchCorrecto As Boolean = False
     Friend LectorDatos As New ControlDatos
     Friend Charter_Resumenes1 As New Charter_Resumenes
     Public Arch1 As String = ""
@@ -282,11 +282,10 @@ Public Class Form1
                 Me.Close()
                 Return
             End If
-            ' LecturaCorrecta is read only after the path is set. ArchIncorr holds True when the
-            ' read succeeded.
+            ' LecturaCorrecta is read only after the path is set.
             LectorDatos.RutaArchivResult(0) = Arch1
-            ArchIncorr = LectorDatos.LecturaCorrecta
-            If Not ArchIncorr Then
+            ArchCorrecto = LectorDatos.LecturaCorrecta
+            If Not ArchCorrecto Then
                 ' A bad first file closes the program, while a bad second file only shows a
                 ' message and is left off the chart.
                 Me.Close()
@@ -297,8 +296,8 @@ Public Class Form1
             Call PonerTituloVentana()
             If Arch2 <> "" And Arch2 <> "False" Then  'para que no salte el cuadro de Archivo incorrecto!!!!!!!!
                 LectorDatos.RutaArchivResult(1) = Arch2
-                ArchIncorr = LectorDatos.LecturaCorrecta
-                If Not ArchIncorr Then
+                ArchCorrecto = LectorDatos.LecturaCorrecta
+                If Not ArchCorrecto Then
                     MsgBox(My.Resources.ObserIncorr, MsgBoxStyle.Information, My.Resources.Atencion)
                 Else
                     Charter_Grafico1.Arch2 = Arch2
@@ -371,12 +370,6 @@ Public Class Form1
         End If
 
         My.Application.ChangeCulture(originalculture)
-
-        Try
-
-        Catch ex As Exception
-
-        End Try
 
 
     End Sub
@@ -526,9 +519,9 @@ Public Class Form1
 
 
             LectorDatos.RutaArchivResult(0) = Arch1
-            ArchIncorr = LectorDatos.LecturaCorrecta
+            ArchCorrecto = LectorDatos.LecturaCorrecta
 
-            If Not ArchIncorr Then
+            If Not ArchCorrecto Then
                 Exit Sub
             End If
 
@@ -597,9 +590,9 @@ Public Class Form1
         Dim nombreArch As String
 
         ' Saving is allowed only while the current result file still reads correctly.
-        ArchIncorr = LectorDatos.LecturaCorrecta
+        ArchCorrecto = LectorDatos.LecturaCorrecta
 
-        If ArchIncorr Then
+        If ArchCorrecto Then
 
             Dim saveFileDialog As SaveFileDialog = New SaveFileDialog()
 
@@ -789,16 +782,11 @@ Public Class Form1
     ''' tab. When all tabs are removed SelectedTab is Nothing, and the resulting exception is
     ''' swallowed.
     ''' </summary>
-    Private Sub TP_Resum_Leave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_Menus.SelectedIndexChanged
+    Private Sub TB_Menus_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TB_Menus.SelectedIndexChanged
         Try
             If TB_Menus.SelectedTab.Name = "TP_Resum" Then
                 StatusStrip1.Visible = True
             Else
-                Try
-
-                Catch ex As Exception
-                End Try
-
                 StatusStrip1.Visible = False
             End If
         Catch ex As Exception
