@@ -223,7 +223,7 @@ Public Class Charter_Edicion
     End Sub
 
     Private Sub CB_Series_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles CB_Series.SelectedIndexChanged
-        Dim devuelto As [Object]
+        Dim devuelto As String
 
         TB_Nombre.Text = CB_Series.SelectedItem.ToString
 
@@ -235,7 +235,7 @@ Public Class Charter_Edicion
 
         If devuelto = "Line" Then
             devuelto = GrafPrincipal.Chart1.Series.Item(TB_Nombre.Text).BorderDashStyle.ToString
-            SelectTipoCurva(devuelto)
+            SelectTipoLinea(devuelto)
         ElseIf devuelto = "Point" Then
             devuelto = GrafPrincipal.Chart1.Series.Item(TB_Nombre.Text).MarkerStyle.ToString
             SelectTipoPunto(devuelto)
@@ -266,7 +266,7 @@ Public Class Charter_Edicion
         End Select
     End Sub
 
-    Sub SelectTipoCurva(ByVal tipocurva As String)
+    Sub SelectTipoLinea(ByVal tipocurva As String)
         Select Case tipocurva
             Case "Solid" : CB_TipoLinea.SelectedIndex = 0
             Case "Dash" : CB_TipoLinea.SelectedIndex = 1
@@ -305,12 +305,12 @@ Public Class Charter_Edicion
     Function CambiaTipoGraf(ByVal indice As Integer) As Integer
         Dim tipografico As Integer
         Select Case indice
-            Case 0 : tipografico = 0
-            Case 1 : tipografico = 3
-            Case 2 : tipografico = 4
-            Case 3 : tipografico = 7
-            Case 4 : tipografico = 10
-            Case 5 : tipografico = 12
+            Case 0 : tipografico = SeriesChartType.Point
+            Case 1 : tipografico = SeriesChartType.Line
+            Case 2 : tipografico = SeriesChartType.Spline
+            Case 3 : tipografico = SeriesChartType.Bar
+            Case 4 : tipografico = SeriesChartType.Column
+            Case 5 : tipografico = SeriesChartType.StackedColumn100
         End Select
         Return tipografico
     End Function
@@ -321,11 +321,11 @@ Public Class Charter_Edicion
     Function CambiaTipoLinea(ByVal indice As Integer) As Integer
         Dim tipolinea As Integer
         Select Case indice
-            Case 0 : tipolinea = 5 'Solid
-            Case 1 : tipolinea = 1 'Dash
-            Case 2 : tipolinea = 2 'DashDot
-            Case 3 : tipolinea = 3 'DashDotDot
-            Case 4 : tipolinea = 4 'Dot
+            Case 0 : tipolinea = ChartDashStyle.Solid
+            Case 1 : tipolinea = ChartDashStyle.Dash
+            Case 2 : tipolinea = ChartDashStyle.DashDot
+            Case 3 : tipolinea = ChartDashStyle.DashDotDot
+            Case 4 : tipolinea = ChartDashStyle.Dot
         End Select
         Return tipolinea
     End Function
@@ -336,15 +336,15 @@ Public Class Charter_Edicion
     Function CambiaTipoPunto(ByVal indice As Integer) As Integer
         Dim tipopunto As Integer
         Select Case indice
-            Case 0 : tipopunto = 2 'Circle
-            Case 1 : tipopunto = 5 'Cross
-            Case 2 : tipopunto = 3 'Diamond
-            Case 3 : tipopunto = 1 'Square
-            Case 4 : tipopunto = 9 'Star10
-            Case 5 : tipopunto = 6 'Star4
-            Case 6 : tipopunto = 7 'Star5
-            Case 7 : tipopunto = 8 'Star6
-            Case 8 : tipopunto = 4 'Triangle
+            Case 0 : tipopunto = MarkerStyle.Circle
+            Case 1 : tipopunto = MarkerStyle.Cross
+            Case 2 : tipopunto = MarkerStyle.Diamond
+            Case 3 : tipopunto = MarkerStyle.Square
+            Case 4 : tipopunto = MarkerStyle.Star10
+            Case 5 : tipopunto = MarkerStyle.Star4
+            Case 6 : tipopunto = MarkerStyle.Star5
+            Case 7 : tipopunto = MarkerStyle.Star6
+            Case 8 : tipopunto = MarkerStyle.Triangle
         End Select
         Return tipopunto
     End Function
@@ -388,10 +388,9 @@ Public Class Charter_Edicion
     End Sub
 
     ''' <summary>
-    ''' This runs on Click despite its name. On Cancel, colorSerie keeps its last value and the panel is
-    ''' repainted with it.
+    ''' On Cancel, colorSerie keeps its last value and the panel is repainted with it.
     ''' </summary>
-    Private Sub Panel1_Paint(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel1.Click
+    Private Sub Panel1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Panel1.Click
 
         If ColorDialog1.ShowDialog() = DialogResult.OK Then
             colorSerie = ColorDialog1.Color
