@@ -154,7 +154,7 @@ Public Class VisorTests
         Dim f = Arranca("<Visor><ARCHIVO>" & Dato("diario.info") & "</ARCHIVO><ARCHIVO2>" & Dato("observado.info") & "</ARCHIVO2></Visor>")
         Anyade(f, "Río Alto")
         f.TB_Menus.SelectedTab = f.TP_Analisis
-        f.Charter_Analisis1.CB_Fexas.SelectedIndex = 2
+        f.Charter_Analisis1.CB_Fechas.SelectedIndex = 2
         f.Charter_Analisis1.CB_Agrupac.SelectedIndex = 0
         f.Charter_Analisis1.BT_Mostrar.PerformClick()
         AnyadeObservado(f)
@@ -219,8 +219,8 @@ Public Class VisorTests
         Anyade(f, "Embalse", "Embalse Alto", "Volumen")
         f.TB_Menus.SelectedTab = f.TP_Analisis
         Dim an = f.Charter_Analisis1
-        Assert.That(an.CB_Fexas.Items.Cast(Of String), [Is].EqualTo({"Meses", "Años"}))
-        an.CB_Fexas.SelectedIndex = 0
+        Assert.That(an.CB_Fechas.Items.Cast(Of String), [Is].EqualTo({"Meses", "Años"}))
+        an.CB_Fechas.SelectedIndex = 0
         an.CB_Agrupac.SelectedIndex = 0
         an.BT_Tabla.PerformClick()
         Dim tabla = Application.OpenForms.OfType(Of TablaResumen).Single()
@@ -229,7 +229,7 @@ Public Class VisorTests
         Assert.That(dt.Rows(0)(0), [Is].EqualTo("1990"))
         Assert.That(dt.Rows(2)(0), [Is].EqualTo("Total"))
         tabla.Dispose()
-        an.CB_Fexas.SelectedIndex = 1
+        an.CB_Fechas.SelectedIndex = 1
         an.BT_Mostrar.PerformClick()
         Assert.That(Grafico(f).Series(0).Points.Count, [Is].EqualTo(3))
         f.Charter_Grafico1.BT_Table.PerformClick()
@@ -243,7 +243,7 @@ Public Class VisorTests
         End Using
         Anyade(f, "Embalse", "Embalse Alto", "Volumen")
         f.TB_Menus.SelectedTab = f.TP_Analisis
-        an.CB_Fexas.SelectedIndex = 1
+        an.CB_Fechas.SelectedIndex = 1
         an.CB_Agrupac.SelectedIndex = 0
         an.BT_Mostrar.PerformClick()
         Assert.That(Grafico(f).Series(0).Points.Select(Function(p) p.YValues(0)), [Is].EqualTo({177.3, 600, 70}).Within(0.001))

@@ -30,7 +30,7 @@ Partial Class Charter_Analisis
         Me.Label4 = New System.Windows.Forms.Label()
         Me.CB_Agrupac = New System.Windows.Forms.ComboBox()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.CB_Fexas = New System.Windows.Forms.ComboBox()
+        Me.CB_Fechas = New System.Windows.Forms.ComboBox()
         Me.GB_Analisis.SuspendLayout()
         Me.GB_Gescal.SuspendLayout()
         Me.SuspendLayout()
@@ -43,7 +43,7 @@ Partial Class Charter_Analisis
         Me.GB_Analisis.Controls.Add(Me.Label4)
         Me.GB_Analisis.Controls.Add(Me.CB_Agrupac)
         Me.GB_Analisis.Controls.Add(Me.Label5)
-        Me.GB_Analisis.Controls.Add(Me.CB_Fexas)
+        Me.GB_Analisis.Controls.Add(Me.CB_Fechas)
         Me.GB_Analisis.Dock = System.Windows.Forms.DockStyle.Fill
         Me.GB_Analisis.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
         Me.GB_Analisis.Location = New System.Drawing.Point(0, 0)
@@ -132,15 +132,15 @@ Partial Class Charter_Analisis
         Me.Label5.TabIndex = 44
         Me.Label5.Text = "Mostrar por:"
         '
-        'CB_Fexas
+        'CB_Fechas
         '
-        Me.CB_Fexas.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.CB_Fexas.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.CB_Fexas.FormattingEnabled = True
-        Me.CB_Fexas.Location = New System.Drawing.Point(77, 35)
-        Me.CB_Fexas.Name = "CB_Fexas"
-        Me.CB_Fexas.Size = New System.Drawing.Size(138, 21)
-        Me.CB_Fexas.TabIndex = 43
+        Me.CB_Fechas.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.CB_Fechas.Font = New System.Drawing.Font("Microsoft Sans Serif", 8.25!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.CB_Fechas.FormattingEnabled = True
+        Me.CB_Fechas.Location = New System.Drawing.Point(77, 35)
+        Me.CB_Fechas.Name = "CB_Fechas"
+        Me.CB_Fechas.Size = New System.Drawing.Size(138, 21)
+        Me.CB_Fechas.TabIndex = 43
         '
         'Charter_Analisis
         '
@@ -160,7 +160,7 @@ Partial Class Charter_Analisis
     Friend WithEvents Label4 As System.Windows.Forms.Label
     Friend WithEvents CB_Agrupac As System.Windows.Forms.ComboBox
     Friend WithEvents Label5 As System.Windows.Forms.Label
-    Friend WithEvents CB_Fexas As System.Windows.Forms.ComboBox
+    Friend WithEvents CB_Fechas As System.Windows.Forms.ComboBox
     Friend WithEvents GB_Gescal As System.Windows.Forms.GroupBox
     Friend WithEvents BT_GenerarGD As System.Windows.Forms.Button
     Friend WithEvents BT_Tabla As System.Windows.Forms.Button

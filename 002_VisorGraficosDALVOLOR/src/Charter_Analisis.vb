@@ -18,14 +18,14 @@ Public Class Charter_Analisis
     End Property
 
     Public Sub Charter_Analisis_Load()
-        Me.CB_Fexas.Items.Clear()
+        Me.CB_Fechas.Items.Clear()
         Dim N_Fechas As Integer = 0
         N_Fechas = LectorDatos.DameTitulosAcumula.Length
         For i = 0 To N_Fechas - 1
-            CB_Fexas.Items.Add(LectorDatos.DameTitulosAcumula(i))
+            CB_Fechas.Items.Add(LectorDatos.DameTitulosAcumula(i))
         Next
         ' Assumes DameTitulosAcumula has at least one title; with none, setting index 0 throws.
-        Me.CB_Fexas.SelectedIndex = 0
+        Me.CB_Fechas.SelectedIndex = 0
         Me.CB_Agrupac.SelectedIndex = 0
         ' The GESCAL group is shown once per flagged load. The flag is reset, but the group is
         ' never hidden again here.
@@ -40,7 +40,7 @@ Public Class Charter_Analisis
             MsgBox("No hay series representadas.")
         Else
 
-            GrafPrincipal.CrearNuevoGraf(CB_Fexas.SelectedIndex, CB_Agrupac.SelectedIndex)
+            GrafPrincipal.CrearNuevoGraf(CB_Fechas.SelectedIndex, CB_Agrupac.SelectedIndex)
         End If
     End Sub
 
@@ -49,12 +49,12 @@ Public Class Charter_Analisis
             MsgBox("No hay series representadas.")
         Else
             ' The chart is rebuilt first so the table reflects the current selection.
-            GrafPrincipal.CrearNuevoGraf(CB_Fexas.SelectedIndex, CB_Agrupac.SelectedIndex)
+            GrafPrincipal.CrearNuevoGraf(CB_Fechas.SelectedIndex, CB_Agrupac.SelectedIndex)
             Dim FrmTabla As New TablaResumen
             FrmTabla.AsignarGrafico = GrafPrincipal
             ' Only the first grouping with the first operation passes the reader's date code.
             ' Every other combination passes 0.
-            If CB_Fexas.SelectedIndex = 0 And CB_Agrupac.SelectedIndex = 0 Then
+            If CB_Fechas.SelectedIndex = 0 And CB_Agrupac.SelectedIndex = 0 Then
                 FrmTabla.CodigoFecha = LectorDatos.CodFecha
             Else
                 FrmTabla.CodigoFecha = 0
@@ -74,7 +74,7 @@ Public Class Charter_Analisis
         If System.IO.File.Exists(rutaGD_gescal & "\gdgescal.xls") Then
             Dim respuesta As Integer = MsgBox("¿Desea crear un nuevo gráfico dinámico? Si pulsa en 'Sí', se creará uno nuevo, si por el contrario pulsa en 'No', se actualizará.", MsgBoxStyle.YesNo)
 
-            If respuesta = 6 Then 'Indica un valor de 6 si es yes (6 es yes, 7 en no)
+            If respuesta = MsgBoxResult.Yes Then
                 nuevo = True
             Else
                 nuevo = False
@@ -239,8 +239,8 @@ Public Class Charter_Analisis
             csvStreamWriter.WriteLine("Contaminante,Fecha,Elemento,Valor,Tipo")
             For Each fila As DataRow In dsCalidad2.Tables("Calidad").Rows
                 Dim linea As String = ""
-                For iii = 0 To dsCalidad2.Tables("Calidad").Columns.Count - 1
-                    linea = linea & Convert.ToString(fila(iii), Globalization.CultureInfo.InvariantCulture) & ","
+                For col = 0 To dsCalidad2.Tables("Calidad").Columns.Count - 1
+                    linea = linea & Convert.ToString(fila(col), Globalization.CultureInfo.InvariantCulture) & ","
                 Next
                 linea = linea.TrimEnd(",")
                 csvStreamWriter.WriteLine(linea)

@@ -72,10 +72,10 @@ Public Class Charter_Opciones
     ''' <remarks></remarks>
     Private Sub BT_Limpiar_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles BT_Limpiar.Click
         'Ante la posibilidad de pulsar por error
-        Dim RespuestaUsuario As Integer = MsgBox(My.Resources.Resources.BorrarTodasSeries, MsgBoxStyle.YesNo, My.Resources.Resources.Atencion)
+        Dim RespuestaUsuario As Integer = MsgBox(My.Resources.BorrarTodasSeries, MsgBoxStyle.YesNo, My.Resources.Atencion)
         'Si reponde afirmativamente...
-        If RespuestaUsuario = 6 Then
-            ' 6 is the Yes result of MsgBox; any other answer leaves the chart as it is.
+        If RespuestaUsuario = MsgBoxResult.Yes Then
+            ' Any other answer leaves the chart as it is.
             GrafPrincipal.LimpiarGrafico()
         End If
     End Sub
